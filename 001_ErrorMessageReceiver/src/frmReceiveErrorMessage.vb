@@ -28,8 +28,9 @@ Public Class frmReceiveErrorMessage
 
       Dim localEP As New IPEndPoint(IPAddress.Any, port_num)
       ' Binds on every local address; if the port is already in use this throws and the general
-      ' error path closes the form.
-      udpClientR = New UdpClient(localEP)
+      ' error path closes the form. Exclusive use keeps a second bind on the port from succeeding.
+      udpClientR = New UdpClient(AddressFamily.InterNetwork) With {.ExclusiveAddressUse = True}
+      udpClientR.Client.Bind(localEP)
       udpClientR.BeginReceive(AddressOf ReceiveCallback, udpClientR)
       TopMost = True
 
