@@ -8,7 +8,7 @@ Friend Module BasCommon
     ''' Must be assigned before any Base-derived object is built, because Base copies this reference
     ''' in its constructor.
     ''' </summary>
-    Friend objSQLite As SQLite
+    Friend objSQLite As clsSQLite
 
     Friend objValueTable As DataTable
 

@@ -319,8 +319,13 @@ Friend Module BasFunction
     ''' <remarks></remarks>
     Friend Function IsInstalledCheck(ByVal avApplicationName As String) As Boolean
         Dim bolResult As Boolean = False
-        ' GetTypeFromProgID returns Nothing for an unregistered ProgID rather than throwing.
-        Dim objColor As System.Type = Type.GetTypeFromProgID(avApplicationName)
+        ' GetTypeFromProgID returns Nothing for an unregistered ProgID. Where ProgIDs cannot be
+        ' resolved at all (Mono throws NotImplementedException), the application counts as not installed.
+        Dim objColor As System.Type = Nothing
+        Try
+            objColor = Type.GetTypeFromProgID(avApplicationName)
+        Catch ex As NotImplementedException
+        End Try
 
         If Not (objColor Is Nothing) Then
 

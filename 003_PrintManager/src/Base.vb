@@ -4,7 +4,7 @@ Public Class Base
     ''' SQLiteオブジェクト
     ''' </summary>
     ''' <remarks></remarks>
-    Friend objSQLite As SQLite
+    Friend objSQLite As clsSQLite
 
     '--------------------------------------------------------------------
     '　メソッド名　： New

@@ -1,0 +1,54 @@
+Imports System.Text.RegularExpressions
+
+''' <summary>
+''' 各画面の基本フォーム。画面タイトル、一覧グリッド、ステータスバーのメッセージと、終了・戻る・キーのボタンを持つ。
+''' </summary>
+Public Class frmBase
+
+    ''' <summary>画面タイトル（フォームのタイトルにも表示する）</summary>
+    Friend Property TitleString As String
+        Get
+            Return lblTitle.Text
+        End Get
+        Set(value As String)
+            lblTitle.Text = value
+        End Set
+    End Property
+
+    Private Sub frmBase_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        If Not String.IsNullOrEmpty(lblTitle.Text) Then Me.Text = lblTitle.Text
+    End Sub
+
+    ''' <summary>ステータスバーにメッセージを表示する。</summary>
+    Friend Sub SetMessage(ByVal avMessage As String)
+        lblMessage.Text = avMessage
+    End Sub
+
+    ''' <summary>ステータスバーの表示形式（エラー：赤地に白、案内：紺の太字、どちらでもない：通常）</summary>
+    Friend Sub SetStatusStyle(ByVal avIsError As Boolean, ByVal avIsGuide As Boolean)
+        If avIsError Then
+            lblMessage.ForeColor = Color.White
+            lblMessage.BackColor = Color.Red
+        Else
+            lblMessage.ForeColor = If(avIsGuide, Color.Navy, SystemColors.ControlText)
+            lblMessage.BackColor = SystemColors.Control
+        End If
+        lblMessage.Font = New Font(lblMessage.Font, If(avIsGuide, FontStyle.Bold, FontStyle.Regular))
+    End Sub
+
+    ''' <summary>一覧を表示する。表示名（別名）のない列（元の値、無効フラグ、_ORG 列）は隠す。</summary>
+    Friend Sub ShowList(ByVal avGrid As DataGridView, ByVal avTable As DataTable)
+        RemoveHandler avGrid.ColumnAdded, AddressOf HideRawColumn
+        AddHandler avGrid.ColumnAdded, AddressOf HideRawColumn
+        avGrid.DataSource = avTable
+    End Sub
+
+    Private Sub HideRawColumn(sender As Object, e As DataGridViewColumnEventArgs)
+        e.Column.Visible = Not Regex.IsMatch(e.Column.Name, "^[A-Za-z0-9_]+$")
+    End Sub
+
+    Private Sub cmdQuit_Click(sender As Object, e As EventArgs) Handles cmdQuit.Click, cmdBack.Click
+        Me.Close()
+    End Sub
+
+End Class

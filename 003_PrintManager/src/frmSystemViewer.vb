@@ -1,0 +1,33 @@
+''' <summary>
+''' システムマスタの一覧。上にシステム、下に選んだシステムのサブシステムを表示する。
+''' </summary>
+Public Class frmSystemViewer
+
+    Private Const PROGRAM_NAME As String = "システムマスタ"
+
+    Private objSystem As New clsSystemMaster
+
+    Public Sub New()
+        InitializeComponent()
+        TitleString = PROGRAM_NAME
+    End Sub
+
+    Private Sub frmSystemViewer_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        objSQLite.PG_ID = Me.Name
+        cmdBack.Visible = True
+        ShowList(DataGridView1, objSQLite.GetDataTable(objSystem.GetViewerSql()))
+    End Sub
+
+    ''' <summary>選んだシステムのコード</summary>
+    Private ReadOnly Property SYSTEM_CD As String
+        Get
+            If DataGridView1.CurrentRow Is Nothing Then Return String.Empty
+            Return DataGridView1.CurrentRow.Cells("コード").Value.ToString()
+        End Get
+    End Property
+
+    Private Sub DataGridView1_SelectionChanged(sender As Object, e As EventArgs) Handles DataGridView1.SelectionChanged
+        ShowList(DataGridView2, objSystem.GetSubSystemList(SYSTEM_CD))
+    End Sub
+
+End Class
