@@ -7,16 +7,18 @@ Public Class ErrorMessageReceiverTests
 
     Private Shared ReadOnly Settings As ErrorMessageReceiver.My.MySettings = ErrorMessageReceiver.My.MySettings.Default
 
+    Public Sub New()
+        ResetScreens()
+    End Sub
+
     Private Shared Function FreePort() As Integer
         Using objClient As New UdpClient(0)
             Return CType(objClient.Client.LocalEndPoint, IPEndPoint).Port
         End Using
     End Function
 
-    ''' <summary>プログラムの起動と同じく My.Application で実行し、終了まで待つ。</summary>
-    Private Shared Sub RunProgram()
-        Dim objApplication As New ErrorMessageReceiver.My.MyApplication()
-        objApplication.Run(New String() {})
+    Private Shared Sub RunProgram(ByVal avSetup As Action)
+        TestSupport.RunProgram(Function() New ErrorMessageReceiver.My.MyApplication(), avSetup)
     End Sub
 
     <Fact>
@@ -27,20 +29,22 @@ Public Class ErrorMessageReceiverTests
         Dim objState As FormWindowState
         Settings.RECEIVE_PORT = intPort
 
-        WhenShown(Of frmReceiveErrorMessage)(
-            Sub(f)
-                strPort = f.lblPort.Text
-                Using objSender As New UdpClient()
-                    objSender.Send(Encoding.UTF8.GetBytes("印刷エラー１"), Encoding.UTF8.GetByteCount("印刷エラー１"), "127.0.0.1", intPort)
-                    PumpUntil(Function() f.RichTextBox1.Text.Contains("印刷エラー１"))
-                    objSender.Send(Encoding.UTF8.GetBytes("印刷エラー２"), Encoding.UTF8.GetByteCount("印刷エラー２"), "127.0.0.1", intPort)
-                    PumpUntil(Function() f.RichTextBox1.Text.Contains("印刷エラー２"))
-                End Using
-                strLines = f.RichTextBox1.Lines
-                objState = f.WindowState
-                f.Close()
+        RunProgram(
+            Sub()
+                WhenShown(Of frmReceiveErrorMessage)(
+                    Sub(f)
+                        strPort = f.lblPort.Text
+                        Using objSender As New UdpClient()
+                            objSender.Send(Encoding.UTF8.GetBytes("印刷エラー１"), Encoding.UTF8.GetByteCount("印刷エラー１"), "127.0.0.1", intPort)
+                            PumpUntil(Function() f.RichTextBox1.Text.Contains("印刷エラー１"))
+                            objSender.Send(Encoding.UTF8.GetBytes("印刷エラー２"), Encoding.UTF8.GetByteCount("印刷エラー２"), "127.0.0.1", intPort)
+                            PumpUntil(Function() f.RichTextBox1.Text.Contains("印刷エラー２"))
+                        End Using
+                        strLines = f.RichTextBox1.Lines
+                        objState = f.WindowState
+                        f.Close()
+                    End Sub)
             End Sub)
-        RunProgram()
 
         Assert.Equal(intPort.ToString(), strPort)
         Assert.Matches("^\d{4}/\d\d/\d\d \d\d:\d\d:\d\d 印刷エラー２$", strLines(0))
@@ -54,8 +58,10 @@ Public Class ErrorMessageReceiverTests
             objOther.Client.Bind(New IPEndPoint(IPAddress.Any, 0))
             Settings.RECEIVE_PORT = CType(objOther.Client.LocalEndPoint, IPEndPoint).Port
             Messages.Clear()
-            AnswerMessage()
-            RunProgram()
+            RunProgram(
+                Sub()
+                    AnswerMessage()
+                End Sub)
         End Using
 
         Assert.Equal({"原因不明のエラーが発生しました。" & vbCrLf & "プログラムを終了します。"}, Messages)
@@ -69,18 +75,20 @@ Public Class ErrorMessageReceiverTests
         Dim intFirst As Integer = Settings.RECEIVE_PORT
         Settings.Save()
         Messages.Clear()
-        WhenShown(Of frmReceiveErrorMessage)(
-            Sub(f)
-                WhenShown(Of Form)(
-                    Sub(objInput)
-                        objInput.Controls.OfType(Of TextBox)().Single().Text = strInput
-                        AnswerMessage()
-                        objInput.Controls.OfType(Of Button)().Single(Function(b) b.Text = "OK").PerformClick()
-                    End Sub,
-                    Function(objInput) objInput IsNot f AndAlso objInput.Text = f.Text)
-                Raise(f.StatusStrip1, "DoubleClick")
+        RunProgram(
+            Sub()
+                WhenShown(Of frmReceiveErrorMessage)(
+                    Sub(f)
+                        WhenShown(Of Form)(
+                            Sub(objInput)
+                                objInput.Controls.OfType(Of TextBox)().Single().Text = strInput
+                                AnswerMessage()
+                                objInput.Controls.OfType(Of Button)().Single(Function(b) b.Text = "OK").PerformClick()
+                            End Sub,
+                            Function(objInput) objInput IsNot f AndAlso objInput.Text = f.Text)
+                        Raise(f.StatusStrip1, "DoubleClick")
+                    End Sub)
             End Sub)
-        RunProgram()
 
         Assert.Equal({strMessage}, Messages)
         Settings.Reload()

@@ -11,19 +11,39 @@ Friend Module TestSupport
     ''' <summary>表示されたメッセージボックスの文言（古い順）</summary>
     Friend ReadOnly Messages As New List(Of String)
 
+    Private ReadOnly Timers As New List(Of Timer)
+
     ''' <summary>型 T の画面が表示されたら、一度だけ avAction を実行する。</summary>
     Friend Sub WhenShown(Of T As Form)(ByVal avAction As Action(Of T), Optional ByVal avMatch As Func(Of T, Boolean) = Nothing)
         Dim objTimer As New Timer With {.Interval = 50}
+        Timers.Add(objTimer)
         AddHandler objTimer.Tick,
             Sub()
                 Dim objForm As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(
-                    Function(f) f.Visible AndAlso (avMatch Is Nothing OrElse avMatch(f)))
+                    Function(f) f.Visible AndAlso IsShown(f) AndAlso (avMatch Is Nothing OrElse avMatch(f)))
                 If objForm Is Nothing Then Exit Sub
                 objTimer.Stop()
-                objTimer.Dispose()
+                Timers.Remove(objTimer)
                 avAction(objForm)
             End Sub
         objTimer.Start()
+    End Sub
+
+    ''' <summary>Load を終えて Shown まで済んだ画面か（Mono の Form は Load 中から Visible になる）</summary>
+    Private Function IsShown(ByVal avForm As Form) As Boolean
+        Return CBool(GetType(Form).GetField("shown_raised", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(avForm))
+    End Function
+
+    ''' <summary>前のテストで使われなかった待ち受けを止め、残った画面を閉じる。</summary>
+    Friend Sub ResetScreens()
+        For Each objTimer As Timer In Timers
+            objTimer.Stop()
+        Next
+        Timers.Clear()
+        For Each objForm As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            objForm.Dispose()
+        Next
+        Messages.Clear()
     End Sub
 
     ''' <summary>次のメッセージボックスの文言を Messages に残し、avResult で閉じる。</summary>
@@ -34,6 +54,27 @@ Friend Module TestSupport
                 f.DialogResult = avResult
             End Sub,
             Function(f) f.GetType().Name = "MessageBoxForm")
+    End Sub
+
+    ''' <summary>
+    ''' プログラムの起動と同じく My.Application で実行し、終了まで待つ。avSetup（画面の待ち受け）も含めて専用の
+    ''' スレッドで動かすので、Mono で起動中に閉じた画面が残す終了要求は、そのスレッドとともに捨てられる。
+    ''' </summary>
+    Friend Sub RunProgram(ByVal avApplication As Func(Of ApplicationServices.WindowsFormsApplicationBase), ByVal avSetup As Action)
+        Dim objError As Exception = Nothing
+        Dim objThread As New Threading.Thread(
+            Sub()
+                Try
+                    avSetup()
+                    avApplication().Run(New String() {})
+                Catch ex As Exception
+                    objError = ex
+                End Try
+            End Sub)
+        objThread.SetApartmentState(Threading.ApartmentState.STA)
+        objThread.Start()
+        objThread.Join()
+        If objError IsNot Nothing Then Throw New Exception("program failed", objError)
     End Sub
 
     ''' <summary>条件が満たされるまでメッセージを処理する。</summary>
@@ -61,7 +102,9 @@ Friend Module TestSupport
             objProcess.WaitForExit()
         End Using
         PrintExecute.BasCommon.ADMIN_FLG = False
-        Messages.Clear()
+        PrintManager.BasCommon.objSQLite = PrintExecute.BasCommon.objSQLite
+        PrintManager.BasCommon.strUserName = String.Empty
+        ResetScreens()
     End Sub
 
     Friend Function Query(ByVal avSQL As String, ParamArray avParameters() As Object) As DataTable
