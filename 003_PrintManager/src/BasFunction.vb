@@ -311,6 +311,11 @@ Friend Module BasFunction
 
     End Function
 
+    ''' <summary>コンボボックスで選んだ項目のコード（選んでいない間、一覧を結び付けている間は空）</summary>
+    Friend Function SelectedCode(ByVal avComboBox As ComboBox) As String
+        Return If(TryCast(avComboBox.SelectedValue, String), String.Empty)
+    End Function
+
     ''' <summary>
     ''' インストールされているか返す
     ''' </summary>

@@ -26,6 +26,8 @@ Partial Class frmBase
         Me.cmdKey = New System.Windows.Forms.Button()
         Me.cmdBack = New System.Windows.Forms.Button()
         Me.cmdQuit = New System.Windows.Forms.Button()
+        Me.cmdAdd = New System.Windows.Forms.Button()
+        Me.cmdDelete = New System.Windows.Forms.Button()
         Me.DataGridView1 = New System.Windows.Forms.DataGridView()
         Me.StatusStrip1 = New System.Windows.Forms.StatusStrip()
         Me.lblMessage = New System.Windows.Forms.ToolStripStatusLabel()
@@ -75,6 +77,28 @@ Partial Class frmBase
         Me.cmdQuit.UseVisualStyleBackColor = True
         Me.cmdQuit.Visible = False
         '
+        'cmdAdd
+        '
+        Me.cmdAdd.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.cmdAdd.Location = New System.Drawing.Point(632, 45)
+        Me.cmdAdd.Name = "cmdAdd"
+        Me.cmdAdd.Size = New System.Drawing.Size(75, 23)
+        Me.cmdAdd.TabIndex = 6
+        Me.cmdAdd.Text = "追加"
+        Me.cmdAdd.UseVisualStyleBackColor = True
+        Me.cmdAdd.Visible = False
+        '
+        'cmdDelete
+        '
+        Me.cmdDelete.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.cmdDelete.Location = New System.Drawing.Point(713, 45)
+        Me.cmdDelete.Name = "cmdDelete"
+        Me.cmdDelete.Size = New System.Drawing.Size(75, 23)
+        Me.cmdDelete.TabIndex = 7
+        Me.cmdDelete.Text = "削除"
+        Me.cmdDelete.UseVisualStyleBackColor = True
+        Me.cmdDelete.Visible = False
+        '
         'DataGridView1
         '
         Me.DataGridView1.AllowUserToAddRows = False
@@ -112,6 +136,8 @@ Partial Class frmBase
         Me.ClientSize = New System.Drawing.Size(800, 450)
         Me.Controls.Add(Me.StatusStrip1)
         Me.Controls.Add(Me.DataGridView1)
+        Me.Controls.Add(Me.cmdDelete)
+        Me.Controls.Add(Me.cmdAdd)
         Me.Controls.Add(Me.cmdQuit)
         Me.Controls.Add(Me.cmdBack)
         Me.Controls.Add(Me.cmdKey)
@@ -131,6 +157,8 @@ Partial Class frmBase
     Friend WithEvents cmdKey As System.Windows.Forms.Button
     Friend WithEvents cmdBack As System.Windows.Forms.Button
     Friend WithEvents cmdQuit As System.Windows.Forms.Button
+    Friend WithEvents cmdAdd As System.Windows.Forms.Button
+    Friend WithEvents cmdDelete As System.Windows.Forms.Button
     Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
     Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
     Friend WithEvents lblMessage As System.Windows.Forms.ToolStripStatusLabel

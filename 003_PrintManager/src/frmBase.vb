@@ -47,6 +47,25 @@ Public Class frmBase
         e.Column.Visible = Not Regex.IsMatch(e.Column.Name, "^[A-Za-z0-9_]+$")
     End Sub
 
+    ''' <summary>追加・削除ボタンを出し、グリッドの操作をステータスバーに案内する。</summary>
+    Friend Sub ShowEditButtons()
+        cmdAdd.Visible = True
+        cmdDelete.Visible = True
+        SetStatusStyle(False, True)
+        SetMessage(DataGridViewEnterMessage)
+    End Sub
+
+    ''' <summary>選んだ行の削除を確かめる。</summary>
+    Friend Function ConfirmDelete() As Boolean
+        Return MessageBox.Show("選択した行を削除しますか？", Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes
+    End Function
+
+    ''' <summary>グリッドで選んだ行の列の値（行が無ければ空）</summary>
+    Friend Function SelectedCell(ByVal avGrid As DataGridView, ByVal avColumn As String) As String
+        If avGrid.CurrentRow Is Nothing Then Return String.Empty
+        Return avGrid.CurrentRow.Cells(avColumn).Value.ToString()
+    End Function
+
     Private Sub cmdQuit_Click(sender As Object, e As EventArgs) Handles cmdQuit.Click, cmdBack.Click
         Me.Close()
     End Sub

@@ -18,16 +18,8 @@ Public Class frmSystemViewer
         ShowList(DataGridView1, objSQLite.GetDataTable(objSystem.GetViewerSql()))
     End Sub
 
-    ''' <summary>選んだシステムのコード</summary>
-    Private ReadOnly Property SYSTEM_CD As String
-        Get
-            If DataGridView1.CurrentRow Is Nothing Then Return String.Empty
-            Return DataGridView1.CurrentRow.Cells("コード").Value.ToString()
-        End Get
-    End Property
-
     Private Sub DataGridView1_SelectionChanged(sender As Object, e As EventArgs) Handles DataGridView1.SelectionChanged
-        ShowList(DataGridView2, objSystem.GetSubSystemList(SYSTEM_CD))
+        ShowList(DataGridView2, objSystem.GetSubSystemList(SelectedCell(DataGridView1, "コード")))
     End Sub
 
 End Class

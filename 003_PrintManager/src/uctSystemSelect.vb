@@ -10,14 +10,14 @@ Public Class uctSystemSelect
     ''' <summary>選んだシステムのコード（一覧を結び付けている間は空）</summary>
     Friend ReadOnly Property SYSTEM_CD As String
         Get
-            Return If(TryCast(cboSystem.SelectedValue, String), String.Empty)
+            Return SelectedCode(cboSystem)
         End Get
     End Property
 
     ''' <summary>選んだサブシステムのコード（一覧を結び付けている間は空）</summary>
     Friend ReadOnly Property SUB_SYSTEM_CD As String
         Get
-            Return If(TryCast(cboSubSystem.SelectedValue, String), String.Empty)
+            Return SelectedCode(cboSubSystem)
         End Get
     End Property
 
