@@ -51,4 +51,20 @@ Public Class clsConfigMaster
         Return objSQLite.GetDataTable(String.Format("SELECT CONFIG_SUBKEY DIRECTORY, CONFIG_VALUE VALUE FROM {0} WHERE CONFIG_KEY = 'DIRECTORY' ORDER BY ROWID", TABLE_NAME))
     End Function
 
+    ''' <summary>設定を登録する。</summary>
+    Friend Function InsRecord(ByVal avCONFIG_KEY As String, ByVal avCONFIG_SUBKEY As String, ByVal avCONFIG_SUBNAME As String, ByVal avCONFIG_VALUE As String) As Integer
+        Return objSQLite.Execute(String.Format("INSERT INTO {0} VALUES (?, ?, ?, ?)", TABLE_NAME), avCONFIG_KEY, avCONFIG_SUBKEY, avCONFIG_SUBNAME, avCONFIG_VALUE)
+    End Function
+
+    ''' <summary>設定の名称と設定値を更新する。</summary>
+    Friend Function UpdRecord(ByVal avCONFIG_KEY As String, ByVal avCONFIG_SUBKEY As String, ByVal avCONFIG_SUBNAME As String, ByVal avCONFIG_VALUE As String) As Integer
+        Return objSQLite.Execute(String.Format("UPDATE {0} SET CONFIG_SUBNAME = ?, CONFIG_VALUE = ? WHERE CONFIG_KEY = ? AND CONFIG_SUBKEY = ?", TABLE_NAME),
+                                 avCONFIG_SUBNAME, avCONFIG_VALUE, avCONFIG_KEY, avCONFIG_SUBKEY)
+    End Function
+
+    ''' <summary>設定を削除する。</summary>
+    Friend Function DelRecord(ByVal avCONFIG_KEY As String, ByVal avCONFIG_SUBKEY As String) As Integer
+        Return objSQLite.Execute(String.Format("DELETE FROM {0} WHERE CONFIG_KEY = ? AND CONFIG_SUBKEY = ?", TABLE_NAME), avCONFIG_KEY, avCONFIG_SUBKEY)
+    End Function
+
 End Class

@@ -59,4 +59,43 @@ Public Class clsSystemMaster
             SUB_TABLE_NAME), avSYSTEM_CD)
     End Function
 
+    ''' <summary>システムを登録する。</summary>
+    Friend Function InsRecord(ByVal avSYSTEM_CD As String, ByVal avSYSTEM_NAME As String, ByVal avREMARK As String,
+                              ByVal avORDER_NUMBER As Integer, ByVal avINVALID_FLG As String) As Integer
+        Return objSQLite.Execute(String.Format("INSERT INTO {0} VALUES (?, ?, ?, ?, ?)", TABLE_NAME),
+                                 avSYSTEM_CD, avSYSTEM_NAME, avREMARK, avORDER_NUMBER, avINVALID_FLG)
+    End Function
+
+    ''' <summary>システムを更新する（コードは変えない）。</summary>
+    Friend Function UpdRecord(ByVal avSYSTEM_CD As String, ByVal avSYSTEM_NAME As String, ByVal avREMARK As String,
+                              ByVal avORDER_NUMBER As Integer, ByVal avINVALID_FLG As String) As Integer
+        Return objSQLite.Execute(String.Format("UPDATE {0} SET SYSTEM_NAME = ?, REMARK = ?, ORDER_NUMBER = ?, INVALID_FLG = ? WHERE SYSTEM_CD = ?", TABLE_NAME),
+                                 avSYSTEM_NAME, avREMARK, avORDER_NUMBER, avINVALID_FLG, avSYSTEM_CD)
+    End Function
+
+    ''' <summary>システムを、そのサブシステムとともに削除する。</summary>
+    Friend Function DelRecord(ByVal avSYSTEM_CD As String) As Integer
+        objSQLite.Execute(String.Format("DELETE FROM {0} WHERE SYSTEM_CD = ?", SUB_TABLE_NAME), avSYSTEM_CD)
+        Return objSQLite.Execute(String.Format("DELETE FROM {0} WHERE SYSTEM_CD = ?", TABLE_NAME), avSYSTEM_CD)
+    End Function
+
+    ''' <summary>サブシステムを登録する。</summary>
+    Friend Function InsSubRecord(ByVal avSYSTEM_CD As String, ByVal avSUB_SYSTEM_CD As String, ByVal avSUB_SYSTEM_NAME As String,
+                                 ByVal avREMARK As String, ByVal avORDER_NUMBER As Integer, ByVal avINVALID_FLG As String) As Integer
+        Return objSQLite.Execute(String.Format("INSERT INTO {0} VALUES (?, ?, ?, ?, ?, ?)", SUB_TABLE_NAME),
+                                 avSYSTEM_CD, avSUB_SYSTEM_CD, avSUB_SYSTEM_NAME, avREMARK, avORDER_NUMBER, avINVALID_FLG)
+    End Function
+
+    ''' <summary>サブシステムを更新する（コードは変えない）。</summary>
+    Friend Function UpdSubRecord(ByVal avSYSTEM_CD As String, ByVal avSUB_SYSTEM_CD As String, ByVal avSUB_SYSTEM_NAME As String,
+                                 ByVal avREMARK As String, ByVal avORDER_NUMBER As Integer, ByVal avINVALID_FLG As String) As Integer
+        Return objSQLite.Execute(String.Format("UPDATE {0} SET SUB_SYSTEM_NAME = ?, REMARK = ?, ORDER_NUMBER = ?, INVALID_FLG = ? WHERE SYSTEM_CD = ? AND SUB_SYSTEM_CD = ?", SUB_TABLE_NAME),
+                                 avSUB_SYSTEM_NAME, avREMARK, avORDER_NUMBER, avINVALID_FLG, avSYSTEM_CD, avSUB_SYSTEM_CD)
+    End Function
+
+    ''' <summary>サブシステムを削除する。</summary>
+    Friend Function DelSubRecord(ByVal avSYSTEM_CD As String, ByVal avSUB_SYSTEM_CD As String) As Integer
+        Return objSQLite.Execute(String.Format("DELETE FROM {0} WHERE SYSTEM_CD = ? AND SUB_SYSTEM_CD = ?", SUB_TABLE_NAME), avSYSTEM_CD, avSUB_SYSTEM_CD)
+    End Function
+
 End Class

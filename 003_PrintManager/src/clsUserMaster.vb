@@ -30,4 +30,23 @@ Public Class clsUserMaster
         Return objSQLite.GetDataTable(String.Format("SELECT * FROM {0} WHERE USER_ID = ?", TABLE_NAME), avUSER_ID)
     End Function
 
+    ''' <summary>ユーザを登録する（パスワードは暗号化して持つ）。</summary>
+    Friend Function InsRecord(ByVal avUSER_ID As String, ByVal avUSER_NAME As String, ByVal avPASSWORD As String,
+                              ByVal avADMIN_FLG As String, ByVal avINVALID_FLG As String) As Integer
+        Return objSQLite.Execute(String.Format("INSERT INTO {0} VALUES (?, ?, ?, ?, ?)", TABLE_NAME),
+                                 avUSER_ID, avUSER_NAME, New clsEncrypt().EncryptString(avPASSWORD, avUSER_ID), avADMIN_FLG, avINVALID_FLG)
+    End Function
+
+    ''' <summary>ユーザを更新する（ユーザIDは変えない）。</summary>
+    Friend Function UpdRecord(ByVal avUSER_ID As String, ByVal avUSER_NAME As String, ByVal avPASSWORD As String,
+                              ByVal avADMIN_FLG As String, ByVal avINVALID_FLG As String) As Integer
+        Return objSQLite.Execute(String.Format("UPDATE {0} SET USER_NAME = ?, PASSWORD = ?, ADMIN_FLG = ?, INVALID_FLG = ? WHERE USER_ID = ?", TABLE_NAME),
+                                 avUSER_NAME, New clsEncrypt().EncryptString(avPASSWORD, avUSER_ID), avADMIN_FLG, avINVALID_FLG, avUSER_ID)
+    End Function
+
+    ''' <summary>ユーザを削除する。</summary>
+    Friend Function DelRecord(ByVal avUSER_ID As String) As Integer
+        Return objSQLite.Execute(String.Format("DELETE FROM {0} WHERE USER_ID = ?", TABLE_NAME), avUSER_ID)
+    End Function
+
 End Class

@@ -66,6 +66,12 @@ Public Class frmBase
         Return avGrid.CurrentRow.Cells(avColumn).Value.ToString()
     End Function
 
+    ''' <summary>コードが既にあることを伝える（保存を取り消すので True を返す）。</summary>
+    Friend Function DuplicateCode() As Boolean
+        MessageBox.Show("このコードは既に登録されています。", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Return True
+    End Function
+
     Private Sub cmdQuit_Click(sender As Object, e As EventArgs) Handles cmdQuit.Click, cmdBack.Click
         Me.Close()
     End Sub

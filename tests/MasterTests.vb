@@ -1,0 +1,177 @@
+Imports PrintManager
+
+''' <summary>システムマスタ・ユーザマスタ・環境設定マスタの追加・修正・削除</summary>
+Public Class MasterTests
+
+    Public Sub New()
+        NewDatabase()
+    End Sub
+
+    ''' <summary>画面 T が開いたら avAction を実行して閉じ、画面を開く。</summary>
+    Private Shared Sub InViewer(Of T As {frmBase, New})(ByVal avAction As Action(Of T))
+        WhenShown(Of T)(
+            Sub(v)
+                avAction(v)
+                v.Close()
+            End Sub)
+        Using objViewer As New T
+            objViewer.ShowDialog()
+        End Using
+    End Sub
+
+    ''' <summary>編集画面が開いたら項目を入れて保存する。</summary>
+    Private Shared Sub WhenEditing(ByVal avFill As Action(Of frmMasterEdit))
+        WhenShown(Of frmMasterEdit)(
+            Sub(f)
+                avFill(f)
+                f.cmdSave.PerformClick()
+                If f.DialogResult = DialogResult.None Then f.cmdCancel.PerformClick()
+            End Sub)
+    End Sub
+
+    Private Shared Sub EditRow(ByVal avGrid As DataGridView, ByVal intRow As Integer, ByVal avFill As Action(Of frmMasterEdit))
+        avGrid.CurrentCell = avGrid.Rows(intRow).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
+        WhenEditing(avFill)
+        Raise(avGrid, "CellDoubleClick", New DataGridViewCellEventArgs(0, intRow))
+    End Sub
+
+    Private Shared Sub DeleteRow(ByVal avGrid As DataGridView, ByVal intRow As Integer, ByVal avDelete As Button)
+        avGrid.CurrentCell = avGrid.Rows(intRow).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
+        AnswerMessage(DialogResult.Yes)
+        avDelete.PerformClick()
+    End Sub
+
+    Private Shared Function GridRows(ByVal avGrid As DataGridView, ParamArray strColumns() As String) As String()
+        Return avGrid.Rows.Cast(Of DataGridViewRow)().Select(
+            Function(r) String.Join("|", strColumns.Select(Function(c) r.Cells(c).Value.ToString()))).ToArray()
+    End Function
+
+    Private Shared Sub Fill(ByVal f As frmMasterEdit, ByVal strCode As String, ByVal strName As String, Optional ByVal bolInvalid As Boolean = False)
+        f.txtCode.Text = strCode
+        f.txtName.Text = strName
+        f.chkInvalid.Checked = bolInvalid
+    End Sub
+
+    <Fact>
+    Public Sub SystemsAndSubSystemsAreMaintained()
+        Dim strSystems As String() = Nothing
+        Dim strAdded As String() = Nothing
+        Dim strSubSystems As String() = Nothing
+
+        InViewer(Of frmSystemViewer)(
+            Sub(v)
+                WhenEditing(Sub(f) Fill(f, "SALES", "販売"))
+                v.cmdAdd.PerformClick()
+                WhenEditing(Sub(f) Fill(f, "STOCK", "在庫"))
+                v.cmdAdd.PerformClick()
+                WhenEditing(Sub(f) Fill(f, "TRIAL", "重複"))
+                AnswerMessage()
+                v.cmdAdd.PerformClick()
+                EditRow(v.DataGridView1, 0, Sub(f) f.txtName.Text = "販売管理")
+                DeleteRow(v.DataGridView1, 1, v.cmdDelete)
+                strSystems = GridRows(v.DataGridView1, "コード", "システム名称", "無効")
+
+                v.DataGridView1.CurrentCell = v.DataGridView1.Rows(0).Cells("コード")
+                WhenEditing(Sub(f) Fill(f, "S01", "受注"))
+                v.cmdSubAdd.PerformClick()
+                WhenEditing(Sub(f) Fill(f, "S02", "出荷", True))
+                v.cmdSubAdd.PerformClick()
+                strAdded = GridRows(v.DataGridView2, "コード", "サブシステム名称", "無効")
+                EditRow(v.DataGridView2, 0, Sub(f) f.numOrder.Value = 5)
+                DeleteRow(v.DataGridView2, 0, v.cmdSubDelete)
+                strSubSystems = GridRows(v.DataGridView2, "コード", "サブシステム名称", "順序")
+            End Sub)
+
+        Assert.Equal({"SALES|販売管理|有効", "TRIAL|試用システム|有効"}, strSystems)
+        Assert.Equal({"S01|受注|有効", "S02|出荷|無効"}, strAdded)
+        Assert.Equal({"S01|受注|5"}, strSubSystems)
+        Assert.Equal({"このコードは既に登録されています。", "選択した行を削除しますか？", "選択した行を削除しますか？"}, Messages)
+    End Sub
+
+    <Fact>
+    Public Sub UsersAreMaintainedAndCanLogIn()
+        Dim strUsers As String() = Nothing
+
+        InViewer(Of frmUserViewer)(
+            Sub(v)
+                WhenEditing(Sub(f)
+                                Fill(f, "USER01", "山田")
+                                f.txtValue.Text = "pass1"
+                            End Sub)
+                v.cmdAdd.PerformClick()
+                WhenEditing(Sub(f)
+                                Fill(f, "USER02", "鈴木")
+                                f.chkAdmin.Checked = True
+                            End Sub)
+                v.cmdAdd.PerformClick()
+                WhenEditing(Sub(f) Fill(f, "ADMIN", "重複"))
+                AnswerMessage()
+                v.cmdAdd.PerformClick()
+                EditRow(v.DataGridView1, 1, Sub(f) f.txtValue.Text = "pass2")
+                DeleteRow(v.DataGridView1, 2, v.cmdDelete)
+                strUsers = GridRows(v.DataGridView1, "ユーザID", "ユーザ名", "権限")
+            End Sub)
+
+        Assert.Equal({"ADMIN|管理者|管理者", "USER01|山田|一般"}, strUsers)
+        Assert.Equal("このコードは既に登録されています。", Messages(0))
+
+        Dim objLogin As New frmLogin
+        WhenShown(Of frmLogin)(
+            Sub(f)
+                f.txtUserID.Text = "USER01"
+                f.txtPassword.Text = "pass2"
+                f.cmdOK.PerformClick()
+            End Sub)
+        Assert.Equal(DialogResult.OK, objLogin.ShowDialog())
+        Assert.Equal("山田", PrintManager.BasCommon.strUserName)
+        Assert.False(PrintExecute.BasCommon.ADMIN_FLG)
+    End Sub
+
+    <Fact>
+    Public Sub DirectoriesAddedInTheConfigMasterReachTheDataFileDialog()
+        Dim strConfig As String() = Nothing
+        Dim strDirectories As String() = Nothing
+
+        InViewer(Of frmConfigViewer)(
+            Sub(v)
+                WhenEditing(Sub(f)
+                                Fill(f, "DIRECTORY", "入力")
+                                f.txtSubCode.Text = "INPUT"
+                                f.txtValue.Text = "/srv/in/"
+                            End Sub)
+                v.cmdAdd.PerformClick()
+                WhenEditing(Sub(f)
+                                Fill(f, "DIRECTORY", "出力")
+                                f.txtSubCode.Text = "OUTPUT"
+                                f.txtValue.Text = "/srv/out/"
+                            End Sub)
+                v.cmdAdd.PerformClick()
+                WhenEditing(Sub(f)
+                                Fill(f, "DIRECTORY", "重複")
+                                f.txtSubCode.Text = "DATA"
+                            End Sub)
+                AnswerMessage()
+                v.cmdAdd.PerformClick()
+                EditRow(v.DataGridView1, 7, Sub(f) f.txtValue.Text = "/srv/input/")
+                DeleteRow(v.DataGridView1, 8, v.cmdDelete)
+                strConfig = GridRows(v.DataGridView1, "サブ設定キー", "設定値").Take(9).ToArray()
+            End Sub)
+
+        WhenShown(Of frmDataFileEdit)(
+            Sub(f)
+                strDirectories = f.cboDataDirectory.Items.Cast(Of DataRowView)().Select(Function(r) r("DisplayMember").ToString()).ToArray()
+                f.Close()
+            End Sub)
+        Using objEdit As New frmDataFileEdit(0)
+            objEdit.ShowDialog()
+        End Using
+
+        Assert.Equal("INPUT|/srv/input/", strConfig(7))
+        Assert.Equal(8, strConfig.Count(Function(c) c.Contains("/")))
+        Assert.Equal("このコードは既に登録されています。", Messages(0))
+        Assert.Contains("/srv/input/", strDirectories)
+        Assert.DoesNotContain("/srv/out/", strDirectories)
+        Assert.Equal("/srv/input/", BasFunction.ConfigStringValue("DIRECTORY", "INPUT"))
+    End Sub
+
+End Class
