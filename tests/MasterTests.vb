@@ -20,8 +20,8 @@ Public Class MasterTests
     End Sub
 
     ''' <summary>編集画面が開いたら項目を入れて保存する。</summary>
-    Private Shared Sub WhenEditing(ByVal avFill As Action(Of frmMasterEdit))
-        WhenShown(Of frmMasterEdit)(
+    Private Shared Sub WhenEditing(ByVal avFill As Action(Of frmRowEdit))
+        WhenShown(Of frmRowEdit)(
             Sub(f)
                 avFill(f)
                 f.cmdSave.PerformClick()
@@ -29,7 +29,7 @@ Public Class MasterTests
             End Sub)
     End Sub
 
-    Private Shared Sub EditRow(ByVal avGrid As DataGridView, ByVal intRow As Integer, ByVal avFill As Action(Of frmMasterEdit))
+    Private Shared Sub EditRow(ByVal avGrid As DataGridView, ByVal intRow As Integer, ByVal avFill As Action(Of frmRowEdit))
         avGrid.CurrentCell = avGrid.Rows(intRow).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
         WhenEditing(avFill)
         Raise(avGrid, "CellDoubleClick", New DataGridViewCellEventArgs(0, intRow))
@@ -46,7 +46,7 @@ Public Class MasterTests
             Function(r) String.Join("|", strColumns.Select(Function(c) r.Cells(c).Value.ToString()))).ToArray()
     End Function
 
-    Private Shared Sub Fill(ByVal f As frmMasterEdit, ByVal strCode As String, ByVal strName As String, Optional ByVal bolInvalid As Boolean = False)
+    Private Shared Sub Fill(ByVal f As frmRowEdit, ByVal strCode As String, ByVal strName As String, Optional ByVal bolInvalid As Boolean = False)
         f.txtCode.Text = strCode
         f.txtName.Text = strName
         f.chkInvalid.Checked = bolInvalid

@@ -74,6 +74,8 @@ Friend Module TestSupport
         objThread.SetApartmentState(Threading.ApartmentState.STA)
         objThread.Start()
         objThread.Join()
+        ' Mono が終了要求をこのスレッドにも送ることがあるので、ここで受け取っておく
+        Application.DoEvents()
         If objError IsNot Nothing Then Throw New Exception("program failed", objError)
     End Sub
 
@@ -104,6 +106,9 @@ Friend Module TestSupport
         PrintExecute.BasCommon.ADMIN_FLG = False
         PrintManager.BasCommon.objSQLite = PrintExecute.BasCommon.objSQLite
         PrintManager.BasCommon.strUserName = String.Empty
+        ' メニューの起動と同じく、フォント名と設定値を読んでおく
+        Call New PrintManager.clsConfigMaster().SetFontName()
+        PrintManager.BasCommon.objValueTable = PrintManager.BasCommon.objSQLite.GetDataTable(New PrintManager.clsConfigMaster().GetViewerSql())
         ResetScreens()
     End Sub
 

@@ -37,13 +37,13 @@ Public Class frmBase
     End Sub
 
     ''' <summary>一覧を表示する。表示名（別名）のない列（元の値、無効フラグ、_ORG 列）は隠す。</summary>
-    Friend Sub ShowList(ByVal avGrid As DataGridView, ByVal avTable As DataTable)
+    Friend Shared Sub ShowList(ByVal avGrid As DataGridView, ByVal avTable As DataTable)
         RemoveHandler avGrid.ColumnAdded, AddressOf HideRawColumn
         AddHandler avGrid.ColumnAdded, AddressOf HideRawColumn
         avGrid.DataSource = avTable
     End Sub
 
-    Private Sub HideRawColumn(sender As Object, e As DataGridViewColumnEventArgs)
+    Private Shared Sub HideRawColumn(sender As Object, e As DataGridViewColumnEventArgs)
         e.Column.Visible = Not Regex.IsMatch(e.Column.Name, "^[A-Za-z0-9_]+$")
     End Sub
 
@@ -67,8 +67,8 @@ Public Class frmBase
     End Function
 
     ''' <summary>コードが既にあることを伝える（保存を取り消すので True を返す）。</summary>
-    Friend Function DuplicateCode() As Boolean
-        MessageBox.Show("このコードは既に登録されています。", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+    Friend Shared Function DuplicateCode(ByVal avCaption As String) As Boolean
+        MessageBox.Show("このコードは既に登録されています。", avCaption, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Return True
     End Function
 

@@ -33,7 +33,7 @@ Public Class frmConfigViewer
     End Sub
 
     Private Sub EditConfig(ByVal avRow As DataGridViewRow)
-        Using objForm As New frmMasterEdit(PROGRAM_NAME)
+        Using objForm As New frmRowEdit(PROGRAM_NAME)
             With objForm
                 .ShowField(.txtCode, "設定キー")
                 .ShowField(.txtSubCode, "サブ設定キー")
@@ -53,7 +53,7 @@ Public Class frmConfigViewer
                     With objForm
                         If avRow Is Nothing Then
                             If IsExistKey("CONFIG_SUBMASTER", "CONFIG_KEY || ':' || CONFIG_SUBKEY", .txtCode.Text & ":" & .txtSubCode.Text, True) Then
-                                e.Cancel = DuplicateCode()
+                                e.Cancel = DuplicateCode(Me.Text)
                                 Exit Sub
                             End If
                             objConfig.InsRecord(.txtCode.Text, .txtSubCode.Text, .txtName.Text, .txtValue.Text)

@@ -41,14 +41,14 @@ Public Class frmSystemViewer
     End Sub
 
     Private Sub EditSystem(ByVal avRow As DataGridViewRow)
-        Using objForm As New frmMasterEdit(PROGRAM_NAME)
+        Using objForm As New frmRowEdit(PROGRAM_NAME)
             objForm.ShowCodeFields("システム名称", avRow)
             AddHandler objForm.Saving,
                 Sub(s, e)
                     With objForm
                         If avRow Is Nothing Then
                             If IsExistKey("SYSTEM_MASTER", "SYSTEM_CD", .txtCode.Text, True) Then
-                                e.Cancel = DuplicateCode()
+                                e.Cancel = DuplicateCode(Me.Text)
                                 Exit Sub
                             End If
                             objSystem.InsRecord(.txtCode.Text, .txtName.Text, .txtRemark.Text, CInt(.numOrder.Value), .chkInvalid.Checked.ToString())
@@ -78,14 +78,14 @@ Public Class frmSystemViewer
     Private Sub EditSubSystem(ByVal avRow As DataGridViewRow)
         Dim strSystem As String = SelectedCell(DataGridView1, "コード")
 
-        Using objForm As New frmMasterEdit(PROGRAM_NAME)
+        Using objForm As New frmRowEdit(PROGRAM_NAME)
             objForm.ShowCodeFields("サブシステム名称", avRow)
             AddHandler objForm.Saving,
                 Sub(s, e)
                     With objForm
                         If avRow Is Nothing Then
                             If IsExistKey("SUB_SYSTEM_MASTER", "SYSTEM_CD || ':' || SUB_SYSTEM_CD", strSystem & ":" & .txtCode.Text, True) Then
-                                e.Cancel = DuplicateCode()
+                                e.Cancel = DuplicateCode(Me.Text)
                                 Exit Sub
                             End If
                             objSystem.InsSubRecord(strSystem, .txtCode.Text, .txtName.Text, .txtRemark.Text, CInt(.numOrder.Value), .chkInvalid.Checked.ToString())

@@ -32,7 +32,7 @@ Public Class frmUserViewer
     End Sub
 
     Private Sub EditUser(ByVal avRow As DataGridViewRow)
-        Using objForm As New frmMasterEdit(PROGRAM_NAME)
+        Using objForm As New frmRowEdit(PROGRAM_NAME)
             With objForm
                 .ShowField(.txtCode, "ユーザID")
                 .ShowField(.txtName, "ユーザ名")
@@ -54,7 +54,7 @@ Public Class frmUserViewer
                     With objForm
                         If avRow Is Nothing Then
                             If IsExistKey("USER_MASTER", "USER_ID", .txtCode.Text, True) Then
-                                e.Cancel = DuplicateCode()
+                                e.Cancel = DuplicateCode(Me.Text)
                                 Exit Sub
                             End If
                             objUser.InsRecord(.txtCode.Text, .txtName.Text, .txtValue.Text, .chkAdmin.Checked.ToString(), .chkInvalid.Checked.ToString())

@@ -1,10 +1,13 @@
 Imports System.ComponentModel
 
 ''' <summary>
-''' マスタの 1 行の追加・修正。呼び出す画面が使う項目を ShowField で出し、保存は Saving で行う
-''' （Cancel にすると画面は開いたまま）。必須項目（IsRequired）が空なら保存しない。
+''' マスタや帳票の 1 行の追加・修正。呼び出す画面が使う項目を ShowField で出し（出した順に並ぶ）、一覧を要る項目には
+''' Filling で値を入れ、保存は Saving で行う（Cancel にすると画面は開いたまま）。必須項目が空なら保存しない。
 ''' </summary>
-Public Class frmMasterEdit
+Public Class frmRowEdit
+
+    ''' <summary>画面を開くとき（コンボボックスの一覧と値を入れる）。</summary>
+    Friend Event Filling As EventHandler
 
     ''' <summary>保存するとき。呼び出す画面が登録し、できなければ e.Cancel を True にする。</summary>
     Friend Event Saving As CancelEventHandler
@@ -45,8 +48,20 @@ Public Class frmMasterEdit
         chkInvalid.DefaultValue = (avRow.Cells("INVALID_FLG").Value.ToString() = "True")
     End Sub
 
-    Private Sub frmMasterEdit_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    ''' <summary>色（#RRGGBB）。色のボタンの背景に出す。</summary>
+    Friend Property ColorValue As String
+        Get
+            Return String.Format("#{0:X2}{1:X2}{2:X2}", cmdColor.BackColor.R, cmdColor.BackColor.G, cmdColor.BackColor.B)
+        End Get
+        Set(value As String)
+            cmdColor.BackColor = If(String.IsNullOrEmpty(value), Color.Black, ColorTranslator.FromHtml(value))
+        End Set
+    End Property
+
+    Private Sub frmRowEdit_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim intTop As Integer = 15
+
+        RaiseEvent Filling(Me, EventArgs.Empty)
 
         For Each objField As Control In objFields
             objField.Top = intTop
@@ -60,10 +75,17 @@ Public Class frmMasterEdit
         Me.ClientSize = New Size(Me.ClientSize.Width, intTop + 52)
     End Sub
 
+    Private Sub cmdColor_Click(sender As Object, e As EventArgs) Handles cmdColor.Click
+        Using objDialog As New ColorDialog With {.Color = cmdColor.BackColor}
+            If objDialog.ShowDialog(Me) = DialogResult.OK Then cmdColor.BackColor = objDialog.Color
+        End Using
+    End Sub
+
     Private Sub cmdSave_Click(sender As Object, e As EventArgs) Handles cmdSave.Click
         Dim objCancel As New CancelEventArgs
 
-        If objFields.OfType(Of cctTextBox)().Any(Function(t) t.IsRequired AndAlso String.IsNullOrEmpty(t.Text)) Then
+        If objFields.OfType(Of cctTextBox)().Any(Function(t) t.IsRequired AndAlso String.IsNullOrEmpty(t.Text)) OrElse
+           objFields.OfType(Of ComboBox)().Any(Function(c) String.IsNullOrEmpty(SelectedCode(c))) Then
             MessageBox.Show("必須項目を入力してください。", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
