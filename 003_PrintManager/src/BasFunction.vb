@@ -316,6 +316,17 @@ Friend Module BasFunction
         Return If(TryCast(avComboBox.SelectedValue, String), String.Empty)
     End Function
 
+    ''' <summary>グリッドで選んだ行のデータ（行が無ければ Nothing）</summary>
+    Friend Function SelectedDataRow(ByVal avGrid As DataGridView) As DataRow
+        If avGrid.CurrentRow Is Nothing Then Return Nothing
+        Return CType(avGrid.CurrentRow.DataBoundItem, DataRowView).Row
+    End Function
+
+    ''' <summary>状態が avState の行（保存で削除・修正・追加の順に書けるよう、状態ごとに取り出す）</summary>
+    Friend Function RowsInState(ByVal avTable As DataTable, ByVal avState As DataRowState) As DataRow()
+        Return avTable.Rows.Cast(Of DataRow)().Where(Function(r) r.RowState = avState).ToArray()
+    End Function
+
     ''' <summary>
     ''' インストールされているか返す
     ''' </summary>

@@ -39,6 +39,12 @@ Public Class frmDataFileViewer
         ShowList(DataGridView1, objSQLite.GetDataTable(objDataFile.GetViewerSql()))
     End Sub
 
+    ''' <summary>データファイルのパス（一覧のデータファイル列。無い ID なら空）</summary>
+    Friend Shared Function DataFileName(ByVal avDATA_FILE_ID As Integer) As String
+        Dim objRows As DataRow() = objSQLite.GetDataTable(New clsDataFileTable().GetViewerSql()).Select("DATA_FILE_ID = " & avDATA_FILE_ID)
+        Return If(objRows.Length > 0, objRows(0)("データファイル").ToString(), String.Empty)
+    End Function
+
     Private Sub cmdAdd_Click(sender As Object, e As EventArgs) Handles cmdAdd.Click
         EditDataFile(0)
     End Sub

@@ -66,10 +66,8 @@ Public Class frmReportEdit
     End Sub
 
     Private Sub SetDataFile(ByVal avDATA_FILE_ID As Integer)
-        Dim objRows As DataRow() = objSQLite.GetDataTable(New clsDataFileTable().GetViewerSql()).Select("DATA_FILE_ID = " & avDATA_FILE_ID)
-
         _DATA_FILE_ID = avDATA_FILE_ID
-        txtDataFile.Text = If(objRows.Length > 0, objRows(0)("データファイル").ToString(), String.Empty)
+        txtDataFile.Text = frmDataFileViewer.DataFileName(avDATA_FILE_ID)
     End Sub
 
     Private Sub cmdDataFile_Click(sender As Object, e As EventArgs) Handles cmdDataFile.Click
@@ -88,14 +86,8 @@ Public Class frmReportEdit
         If Not String.IsNullOrEmpty(strColor) Then e.CellStyle.BackColor = ColorTranslator.FromHtml(strColor)
     End Sub
 
-    ''' <summary>グリッドで選んだ行のデータ（行が無ければ Nothing）</summary>
-    Private Shared Function SelectedRow(ByVal avGrid As DataGridView) As DataRow
-        If avGrid.CurrentRow Is Nothing Then Return Nothing
-        Return CType(avGrid.CurrentRow.DataBoundItem, DataRowView).Row
-    End Function
-
     Private Sub cmdDelete_Click(sender As Object, e As EventArgs) Handles cmdItemDelete.Click, cmdLineDelete.Click, cmdImageDelete.Click
-        Dim objRow As DataRow = SelectedRow(CType(CType(sender, Control).Parent.Controls.OfType(Of DataGridView)().First(), DataGridView))
+        Dim objRow As DataRow = SelectedDataRow(CType(CType(sender, Control).Parent.Controls.OfType(Of DataGridView)().First(), DataGridView))
         If objRow IsNot Nothing Then objRow.Delete()
     End Sub
 
@@ -104,7 +96,7 @@ Public Class frmReportEdit
     End Sub
 
     Private Sub grdItem_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles grdItem.CellDoubleClick
-        If e.RowIndex >= 0 Then EditItem(SelectedRow(grdItem))
+        If e.RowIndex >= 0 Then EditItem(SelectedDataRow(grdItem))
     End Sub
 
     ''' <summary>項目（印字項目、固定文字列、位置、フォント、色）を追加・修正する。</summary>
@@ -119,7 +111,7 @@ Public Class frmReportEdit
                 .ShowField(.numSize, "サイズ")
                 .ShowField(.uctStyle, "装飾")
                 .ShowField(.cmdColor, "色")
-                ShowRowFields(objForm)
+                .ShowRowFields()
             End With
             AddHandler objForm.Filling,
                 Sub()
@@ -137,7 +129,7 @@ Public Class frmReportEdit
                         .numSize.Value = CDec(avRow("ｻｲｽﾞ"))
                         .uctStyle.FontStyle = CInt(avRow("FONT_STYLE"))
                         .ColorValue = avRow("FONT_COLOR").ToString()
-                        FillRowFields(objForm, avRow)
+                        .FillRowFields(avRow)
                     End With
                 End Sub
             AddHandler objForm.Saving,
@@ -160,7 +152,7 @@ Public Class frmReportEdit
                         objRow("装飾") = ConfigStringValue("FONT_STYLE", .uctStyle.FontStyle.ToString())
                         objRow("FONT_STYLE") = .uctStyle.FontStyle
                         objRow("FONT_COLOR") = .ColorValue
-                        SaveRowFields(objForm, objRow)
+                        .SaveRowFields(objRow)
                         If avRow Is Nothing Then objItems.Rows.Add(objRow)
                     End With
                 End Sub
@@ -173,7 +165,7 @@ Public Class frmReportEdit
     End Sub
 
     Private Sub grdLine_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles grdLine.CellDoubleClick
-        If e.RowIndex >= 0 Then EditLine(SelectedRow(grdLine))
+        If e.RowIndex >= 0 Then EditLine(SelectedDataRow(grdLine))
     End Sub
 
     ''' <summary>線（線種、塗りつぶし、始点・終点、色、太さ）を追加・修正する。</summary>
@@ -188,7 +180,7 @@ Public Class frmReportEdit
                 .ShowField(.numY2, "Y2座標")
                 .ShowField(.cmdColor, "色")
                 .ShowField(.numSize, "太さ")
-                ShowRowFields(objForm)
+                .ShowRowFields()
             End With
             AddHandler objForm.Filling,
                 Sub()
@@ -206,7 +198,7 @@ Public Class frmReportEdit
                         .numY2.Value = CDec(avRow("Y2座標"))
                         .ColorValue = avRow("LINE_COLOR").ToString()
                         .numSize.Value = CDec(avRow("太さ"))
-                        FillRowFields(objForm, avRow)
+                        .FillRowFields(avRow)
                     End With
                 End Sub
             AddHandler objForm.Saving,
@@ -223,7 +215,7 @@ Public Class frmReportEdit
                         objRow("Y2座標") = .numY2.Value
                         objRow("LINE_COLOR") = .ColorValue
                         objRow("太さ") = .numSize.Value
-                        SaveRowFields(objForm, objRow)
+                        .SaveRowFields(objRow)
                         If avRow Is Nothing Then objLines.Rows.Add(objRow)
                     End With
                 End Sub
@@ -236,7 +228,7 @@ Public Class frmReportEdit
     End Sub
 
     Private Sub grdImage_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles grdImage.CellDoubleClick
-        If e.RowIndex >= 0 Then EditImage(SelectedRow(grdImage))
+        If e.RowIndex >= 0 Then EditImage(SelectedDataRow(grdImage))
     End Sub
 
     ''' <summary>画像（ファイル、位置と大きさ）を追加・修正する。</summary>
@@ -249,7 +241,7 @@ Public Class frmReportEdit
                 .ShowField(.numY1, "Y座標")
                 .ShowField(.numX2, "幅")
                 .ShowField(.numY2, "高さ")
-                ShowRowFields(objForm)
+                .ShowRowFields()
             End With
             AddHandler objForm.Filling,
                 Sub()
@@ -260,7 +252,7 @@ Public Class frmReportEdit
                         .numY1.Value = CDec(avRow("Y座標"))
                         .numX2.Value = CDec(avRow("幅"))
                         .numY2.Value = CDec(avRow("高さ"))
-                        FillRowFields(objForm, avRow)
+                        .FillRowFields(avRow)
                     End With
                 End Sub
             AddHandler objForm.Saving,
@@ -272,38 +264,13 @@ Public Class frmReportEdit
                         objRow("Y座標") = .numY1.Value
                         objRow("幅") = .numX2.Value
                         objRow("高さ") = .numY2.Value
-                        SaveRowFields(objForm, objRow)
+                        .SaveRowFields(objRow)
                         If avRow Is Nothing Then objImages.Rows.Add(objRow)
                     End With
                 End Sub
             objForm.ShowDialog(Me)
         End Using
     End Sub
-
-    ''' <summary>項目・線・画像に共通の備考・順序・無効を出す。</summary>
-    Private Shared Sub ShowRowFields(ByVal avForm As frmRowEdit)
-        avForm.ShowField(avForm.txtRemark, "備考")
-        avForm.ShowField(avForm.numOrder, "順序")
-        avForm.ShowField(avForm.chkInvalid)
-    End Sub
-
-    Private Shared Sub FillRowFields(ByVal avForm As frmRowEdit, ByVal avRow As DataRow)
-        avForm.txtRemark.Text = avRow("備考").ToString()
-        avForm.numOrder.Value = CDec(avRow("順序"))
-        avForm.chkInvalid.Checked = (avRow("INVALID_FLG").ToString() = "True")
-    End Sub
-
-    Private Shared Sub SaveRowFields(ByVal avForm As frmRowEdit, ByVal avRow As DataRow)
-        avRow("備考") = avForm.txtRemark.Text
-        avRow("順序") = avForm.numOrder.Value
-        avRow("INVALID_FLG") = avForm.chkInvalid.Checked.ToString()
-        avRow("無効") = ConfigStringValue("INVALID_FLG", avForm.chkInvalid.Checked.ToString())
-    End Sub
-
-    ''' <summary>状態が avState の行（削除した行が先、追加した行が後になるよう状態ごとに取り出す）</summary>
-    Private Shared Function RowsIn(ByVal avTable As DataTable, ByVal avState As DataRowState) As DataRow()
-        Return avTable.Rows.Cast(Of DataRow)().Where(Function(r) r.RowState = avState).ToArray()
-    End Function
 
     Private Sub cmdSave_Click(sender As Object, e As EventArgs) Handles cmdSave.Click
         Dim objValues As New clsReportTable.ValuesStructure
@@ -355,15 +322,15 @@ Public Class frmReportEdit
     End Function
 
     Private Sub SaveItems()
-        For Each objRow As DataRow In RowsIn(objItems, DataRowState.Deleted)
+        For Each objRow As DataRow In RowsInState(objItems, DataRowState.Deleted)
             objItem.DelRecord(ItemKeys(objRow("REPORT_ITEM_CD_ORG", DataRowVersion.Original)))
         Next
-        For Each objRow As DataRow In RowsIn(objItems, DataRowState.Modified)
+        For Each objRow As DataRow In RowsInState(objItems, DataRowState.Modified)
             Dim objItemKeys As clsReportItemTable.KeysStructure = ItemKeys(objRow("REPORT_ITEM_CD"))
             objItemKeys.REPORT_ITEM_CD_ORG = objRow("REPORT_ITEM_CD_ORG").ToString()
             objItem.UpdRecord(objItemKeys, ItemValues(objRow))
         Next
-        For Each objRow As DataRow In RowsIn(objItems, DataRowState.Added)
+        For Each objRow As DataRow In RowsInState(objItems, DataRowState.Added)
             objItem.InsRecord(ItemKeys(objRow("REPORT_ITEM_CD")), ItemValues(objRow))
         Next
     End Sub
@@ -382,13 +349,13 @@ Public Class frmReportEdit
     End Function
 
     Private Sub SaveLines()
-        For Each objRow As DataRow In RowsIn(objLines, DataRowState.Deleted)
+        For Each objRow As DataRow In RowsInState(objLines, DataRowState.Deleted)
             objLine.DelRecord(LineKeys(objRow("REPORT_LINE_ID", DataRowVersion.Original)))
         Next
-        For Each objRow As DataRow In RowsIn(objLines, DataRowState.Modified)
+        For Each objRow As DataRow In RowsInState(objLines, DataRowState.Modified)
             objLine.UpdRecord(LineKeys(objRow("REPORT_LINE_ID")), LineValues(objRow))
         Next
-        For Each objRow As DataRow In RowsIn(objLines, DataRowState.Added)
+        For Each objRow As DataRow In RowsInState(objLines, DataRowState.Added)
             objLine.InsRecord(LineKeys(0), LineValues(objRow))
         Next
     End Sub
@@ -406,13 +373,13 @@ Public Class frmReportEdit
     End Function
 
     Private Sub SaveImages()
-        For Each objRow As DataRow In RowsIn(objImages, DataRowState.Deleted)
+        For Each objRow As DataRow In RowsInState(objImages, DataRowState.Deleted)
             objImage.DelRecord(ImageKeys(objRow("REPORT_IMAGE_ID", DataRowVersion.Original)))
         Next
-        For Each objRow As DataRow In RowsIn(objImages, DataRowState.Modified)
+        For Each objRow As DataRow In RowsInState(objImages, DataRowState.Modified)
             objImage.UpdRecord(ImageKeys(objRow("REPORT_IMAGE_ID")), ImageValues(objRow))
         Next
-        For Each objRow As DataRow In RowsIn(objImages, DataRowState.Added)
+        For Each objRow As DataRow In RowsInState(objImages, DataRowState.Added)
             objImage.InsRecord(ImageKeys(0), ImageValues(objRow))
         Next
     End Sub

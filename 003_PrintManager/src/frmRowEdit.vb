@@ -48,6 +48,28 @@ Public Class frmRowEdit
         chkInvalid.DefaultValue = (avRow.Cells("INVALID_FLG").Value.ToString() = "True")
     End Sub
 
+    ''' <summary>行に共通の備考・順序・無効を出す。</summary>
+    Friend Sub ShowRowFields()
+        ShowField(txtRemark, "備考")
+        ShowField(numOrder, "順序")
+        ShowField(chkInvalid)
+    End Sub
+
+    ''' <summary>一覧の行（DataRow）の備考・順序・無効を入れる。</summary>
+    Friend Sub FillRowFields(ByVal avRow As DataRow)
+        txtRemark.Text = avRow("備考").ToString()
+        numOrder.Value = CDec(avRow("順序"))
+        chkInvalid.Checked = (avRow("INVALID_FLG").ToString() = "True")
+    End Sub
+
+    ''' <summary>備考・順序・無効を一覧の行（DataRow）に書く。</summary>
+    Friend Sub SaveRowFields(ByVal avRow As DataRow)
+        avRow("備考") = txtRemark.Text
+        avRow("順序") = numOrder.Value
+        avRow("INVALID_FLG") = chkInvalid.Checked.ToString()
+        avRow("無効") = ConfigStringValue("INVALID_FLG", chkInvalid.Checked.ToString())
+    End Sub
+
     ''' <summary>色（#RRGGBB）。色のボタンの背景に出す。</summary>
     Friend Property ColorValue As String
         Get

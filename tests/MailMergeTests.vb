@@ -1,0 +1,156 @@
+Imports PrintManager
+Imports PrintExecute
+
+''' <summary>差し込みレイアウトファイルマスタ（項目つき）と差し込み帳票データ</summary>
+Public Class MailMergeTests
+
+    Public Sub New()
+        NewDatabase()
+        Execute("INSERT INTO data_file_table VALUES (1,'MONITOR','m.csv','DATA','d.csv','BACKUP','b.csv','ERROR','e.csv','LOG','l.log','',1,'False')")
+    End Sub
+
+    Private Shared Sub InViewer(Of T As {frmBase, New})(ByVal avAction As Action(Of T))
+        WhenShown(Of T)(
+            Sub(v)
+                avAction(v)
+                v.Close()
+            End Sub)
+        Using objViewer As New T
+            objViewer.ShowDialog()
+        End Using
+    End Sub
+
+    Private Shared Sub AddItem(ByVal avForm As frmMailMergeLayoutEdit, ByVal strCode As String, ByVal strName As String)
+        WhenShown(Of frmRowEdit)(
+            Sub(r)
+                r.txtCode.Text = strCode
+                r.txtName.Text = strName
+                r.cmdSave.PerformClick()
+                If r.DialogResult = DialogResult.None Then r.cmdCancel.PerformClick()
+            End Sub)
+        ' 同じ項目コードは断られる
+        If avForm.grdItem.Rows.Cast(Of DataGridViewRow)().Any(Function(r) r.Cells("ITEM_CD").Value.ToString() = strCode) Then AnswerMessage()
+        avForm.cmdItemAdd.PerformClick()
+    End Sub
+
+    Private Shared Sub AddLayout(ByVal avViewer As frmMailMergeLayoutViewer, ByVal strCode As String, ByVal strFile As String, ParamArray strItems() As String)
+        WhenShown(Of frmMailMergeLayoutEdit)(
+            Sub(f)
+                f.txtLayoutCode.Text = strCode
+                f.txtLayoutName.Text = strCode & "の名称"
+                f.txtLayoutFileName.Text = strFile
+                For Each strItem As String In strItems
+                    AddItem(f, strItem, strItem & "のシート")
+                Next
+                f.cmdSave.PerformClick()
+            End Sub)
+        avViewer.cmdAdd.PerformClick()
+    End Sub
+
+    Private Shared Sub DoubleClick(ByVal avGrid As DataGridView, ByVal intRow As Integer)
+        avGrid.CurrentCell = avGrid.Rows(intRow).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
+        Raise(avGrid, "CellDoubleClick", New DataGridViewCellEventArgs(0, intRow))
+    End Sub
+
+    Private Shared Function Values(ByVal strSQL As String) As String()
+        Return Query(strSQL).Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray)).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub LayoutsAreMaintainedWithTheirItems()
+        Dim strLayouts As String() = Nothing
+
+        InViewer(Of frmMailMergeLayoutViewer)(
+            Sub(v)
+                AddLayout(v, "L01", "seikyu.xlsx", "I01", "I02", "I01")
+                AddLayout(v, "L02", "nohin.docx", "I01")
+                ' L01：I02 のシート名称を変え、I01 を消す
+                WhenShown(Of frmMailMergeLayoutEdit)(
+                    Sub(f)
+                        WhenShown(Of frmRowEdit)(
+                            Sub(r)
+                                r.txtName.Text = "金額"
+                                r.cmdSave.PerformClick()
+                            End Sub)
+                        DoubleClick(f.grdItem, 1)
+                        f.grdItem.CurrentCell = f.grdItem.Rows(0).Cells("シート名称")
+                        f.cmdItemDelete.PerformClick()
+                        f.cmdSave.PerformClick()
+                    End Sub)
+                DoubleClick(v.DataGridView1, 0)
+                v.DataGridView1.CurrentCell = v.DataGridView1.Rows(1).Cells("コード")
+                AnswerMessage(DialogResult.Yes)
+                v.cmdDelete.PerformClick()
+                strLayouts = v.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) String.Format("{0}|{1}", r.Cells("コード").Value, r.Cells("レイアウトファイル名").Value)).ToArray()
+            End Sub)
+
+        Assert.Equal({"L01|seikyu.xlsx"}, strLayouts)
+        Assert.Equal({"このコードは既に登録されています。", "選択した行を削除しますか？"}, Messages)
+        Assert.Equal({"TRIAL|TRIAL01|L01|I02|金額||0|False"}, Values("SELECT * FROM mail_merge_layout_item_master"))
+    End Sub
+
+    <Fact>
+    Public Sub MailMergeReportIsMadeEditedAndDeleted()
+        Execute("INSERT INTO mail_merge_layout_master VALUES ('TRIAL','TRIAL01','L01','請求書','seikyu.xlsx','',1,'False')")
+        Dim objCaptions As String() = Nothing
+
+        InViewer(Of frmMailMergeReportViewer)(
+            Sub(v)
+                WhenShown(Of frmMailMergeReportEdit)(
+                    Sub(f)
+                        f.txtReportCode.Text = "M01"
+                        f.txtReportName.Text = "請求書出力"
+                        f.cboReportDirectory.SelectedValue = "REPORT"
+                        f.txtReportFileName.Text = "out.xlsx"
+                        f.cboLayoutDirectory.SelectedValue = "LAYOUT"
+                        f.cboLayout.SelectedValue = "L01"
+                        WhenShown(Of frmDataFileViewer)(Sub(d) DoubleClick(d.DataGridView1, 0))
+                        f.cmdDataFile.PerformClick()
+                        f.cmdSave.PerformClick()
+                    End Sub)
+                v.cmdAdd.PerformClick()
+                WhenShown(Of frmMailMergeReportEdit)(
+                    Sub(f)
+                        f.txtReportCode.Text = "M01"
+                        f.txtReportName.Text = "重複"
+                        AnswerMessage()
+                        f.cmdSave.PerformClick()
+                        f.cmdCancel.PerformClick()
+                    End Sub)
+                v.cmdAdd.PerformClick()
+                WhenShown(Of frmMailMergeReportEdit)(
+                    Sub(f)
+                        f.txtReportName.Text = "請求書出力２"
+                        f.cmdSave.PerformClick()
+                    End Sub)
+                DoubleClick(v.DataGridView1, 0)
+            End Sub)
+
+        Assert.Equal({"M01|請求書出力２|REPORT|out.xlsx|LAYOUT|TRIAL|TRIAL01|L01|1"},
+                     Values("SELECT REPORT_CD, REPORT_NAME, REPORT_DIRECTORY, REPORT_FILE_NAME, LAYOUT_DIRECTORY, LAYOUT_SYSTEM_CD, LAYOUT_SUB_SYSTEM_CD, LAYOUT_CD, DATA_FILE_ID FROM mail_merge_report_table"))
+        Assert.Equal({"このコードは既に登録されています。"}, Messages)
+
+        ' 印刷側（PrintExecute の使用例と同じ）：有効な差し込み帳票として読まれ、フォルダ選択に 7 つのフォルダが並ぶ
+        Dim objRow As DataRow = New clsMailMergeReportTable().GetReportData().Rows.Cast(Of DataRow)().Single()
+        Dim objRecord As New uctPrintRecord(objRow("REPORT_NAME").ToString()) With {
+            .ReportCode = New clsMailMergeReportTable.KeysStructure With {.SYSTEM_CD = "TRIAL", .SUB_SYSTEM_CD = "TRIAL01", .REPORT_CD = "M01"}}
+        objRecord.Status = uctPrintRecord.StatusNum.Printed
+        WhenShown(Of frmFolderSelector)(
+            Sub(f)
+                objCaptions = f.lstFolder.Items.Cast(Of String)().ToArray()
+                f.Close()
+            End Sub)
+        Raise(objRecord.lblStatus, "Click")
+        Assert.Equal("/tmp/PrintManager/Report/out.xlsx", objRow("REPORT_FILE"))
+        Assert.Equal(7, objCaptions.Length)
+
+        InViewer(Of frmMailMergeReportViewer)(
+            Sub(v)
+                v.DataGridView1.CurrentCell = v.DataGridView1.Rows(0).Cells("コード")
+                AnswerMessage(DialogResult.Yes)
+                v.cmdDelete.PerformClick()
+            End Sub)
+        Assert.Empty(Values("SELECT * FROM mail_merge_report_table"))
+    End Sub
+
+End Class
