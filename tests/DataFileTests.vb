@@ -6,18 +6,6 @@ Public Class DataFileTests
         NewDatabase()
     End Sub
 
-    ''' <summary>データファイルの画面が開いたら avAction を実行して閉じ、画面を開く。</summary>
-    Private Shared Sub InViewer(ByVal avWake As frmDataFileViewer.WakeStatus, ByVal avAction As Action(Of frmDataFileViewer))
-        WhenShown(Of frmDataFileViewer)(
-            Sub(v)
-                avAction(v)
-                v.Close()
-            End Sub)
-        Using objViewer As New frmDataFileViewer(avWake)
-            objViewer.ShowDialog()
-        End Using
-    End Sub
-
     ''' <summary>編集画面が開いたら、データとログの欄を入れて保存する。</summary>
     Private Shared Sub WhenEditing(ByVal strDataFile As String, Optional ByVal strRemark As String = Nothing)
         WhenShown(Of frmDataFileEdit)(
@@ -32,38 +20,26 @@ Public Class DataFileTests
             End Sub)
     End Sub
 
-    Private Shared Sub SelectRow(ByVal avViewer As frmDataFileViewer, ByVal intRow As Integer)
-        avViewer.DataGridView1.CurrentCell = avViewer.DataGridView1.Rows(intRow).Cells("データファイル")
-    End Sub
-
-    Private Shared Function GridRows(ByVal avViewer As frmDataFileViewer) As String()
-        Return avViewer.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(
-            Function(r) String.Format("{0}|{1}|{2}", r.Cells("データファイル").Value, r.Cells("ログファイル").Value, r.Cells("備考").Value)).ToArray()
-    End Function
-
     <Fact>
     Public Sub AddEditAndDeleteDataFiles()
         Dim strAdded As String() = Nothing
         Dim strEdited As String() = Nothing
         Dim strDeleted As String() = Nothing
 
-        InViewer(frmDataFileViewer.WakeStatus.EDIT,
+        InViewer(New frmDataFileViewer(frmDataFileViewer.WakeStatus.EDIT),
             Sub(v)
                 WhenEditing("a.csv")
                 v.cmdAdd.PerformClick()
                 WhenEditing("b.csv")
                 v.cmdAdd.PerformClick()
-                strAdded = GridRows(v)
+                strAdded = GridRows(v.DataGridView1, "データファイル", "ログファイル", "備考")
 
-                SelectRow(v, 0)
                 WhenEditing("a2.csv", "修正")
-                Raise(v.DataGridView1, "CellDoubleClick", New DataGridViewCellEventArgs(0, 0))
-                strEdited = GridRows(v)
+                DoubleClickRow(v.DataGridView1, 0)
+                strEdited = GridRows(v.DataGridView1, "データファイル", "ログファイル", "備考")
 
-                SelectRow(v, 1)
-                AnswerMessage(DialogResult.Yes)
-                v.cmdDelete.PerformClick()
-                strDeleted = GridRows(v)
+                DeleteRow(v.DataGridView1, 1, v.cmdDelete)
+                strDeleted = GridRows(v.DataGridView1, "データファイル", "ログファイル", "備考")
             End Sub)
 
         Assert.Equal({"/tmp/PrintManager/Data/a.csv|/tmp/PrintManager/Log/print.log|", "/tmp/PrintManager/Data/b.csv|/tmp/PrintManager/Log/print.log|"}, strAdded)
@@ -78,7 +54,7 @@ Public Class DataFileTests
     Public Sub EmptyDataFileNameIsRefused()
         Dim bolOpen As Boolean
 
-        InViewer(frmDataFileViewer.WakeStatus.EDIT,
+        InViewer(New frmDataFileViewer(frmDataFileViewer.WakeStatus.EDIT),
             Sub(v)
                 WhenShown(Of frmDataFileEdit)(
                     Sub(f)
@@ -108,8 +84,7 @@ Public Class DataFileTests
             Sub(v)
                 strMessage = v.lblMessage.Text
                 bolEdit = v.cmdAdd.Visible
-                SelectRow(v, 1)
-                Raise(v.DataGridView1, "CellDoubleClick", New DataGridViewCellEventArgs(0, 1))
+                DoubleClickRow(v.DataGridView1, 1)
             End Sub)
 
         Assert.Equal(DialogResult.OK, objViewer.ShowDialog())

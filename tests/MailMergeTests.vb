@@ -9,17 +9,6 @@ Public Class MailMergeTests
         Execute("INSERT INTO data_file_table VALUES (1,'MONITOR','m.csv','DATA','d.csv','BACKUP','b.csv','ERROR','e.csv','LOG','l.log','',1,'False')")
     End Sub
 
-    Private Shared Sub InViewer(Of T As {frmBase, New})(ByVal avAction As Action(Of T))
-        WhenShown(Of T)(
-            Sub(v)
-                avAction(v)
-                v.Close()
-            End Sub)
-        Using objViewer As New T
-            objViewer.ShowDialog()
-        End Using
-    End Sub
-
     Private Shared Sub AddItem(ByVal avForm As frmMailMergeLayoutEdit, ByVal strCode As String, ByVal strName As String)
         WhenShown(Of frmRowEdit)(
             Sub(r)
@@ -47,20 +36,11 @@ Public Class MailMergeTests
         avViewer.cmdAdd.PerformClick()
     End Sub
 
-    Private Shared Sub DoubleClick(ByVal avGrid As DataGridView, ByVal intRow As Integer)
-        avGrid.CurrentCell = avGrid.Rows(intRow).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
-        Raise(avGrid, "CellDoubleClick", New DataGridViewCellEventArgs(0, intRow))
-    End Sub
-
-    Private Shared Function Values(ByVal strSQL As String) As String()
-        Return Query(strSQL).Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray)).ToArray()
-    End Function
-
     <Fact>
     Public Sub LayoutsAreMaintainedWithTheirItems()
         Dim strLayouts As String() = Nothing
 
-        InViewer(Of frmMailMergeLayoutViewer)(
+        InViewer(New frmMailMergeLayoutViewer,
             Sub(v)
                 AddLayout(v, "L01", "seikyu.xlsx", "I01", "I02", "I01")
                 AddLayout(v, "L02", "nohin.docx", "I01")
@@ -72,15 +52,13 @@ Public Class MailMergeTests
                                 r.txtName.Text = "金額"
                                 r.cmdSave.PerformClick()
                             End Sub)
-                        DoubleClick(f.grdItem, 1)
-                        f.grdItem.CurrentCell = f.grdItem.Rows(0).Cells("シート名称")
+                        DoubleClickRow(f.grdItem, 1)
+                        SelectRow(f.grdItem, 0)
                         f.cmdItemDelete.PerformClick()
                         f.cmdSave.PerformClick()
                     End Sub)
-                DoubleClick(v.DataGridView1, 0)
-                v.DataGridView1.CurrentCell = v.DataGridView1.Rows(1).Cells("コード")
-                AnswerMessage(DialogResult.Yes)
-                v.cmdDelete.PerformClick()
+                DoubleClickRow(v.DataGridView1, 0)
+                DeleteRow(v.DataGridView1, 1, v.cmdDelete)
                 strLayouts = v.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) String.Format("{0}|{1}", r.Cells("コード").Value, r.Cells("レイアウトファイル名").Value)).ToArray()
             End Sub)
 
@@ -94,7 +72,7 @@ Public Class MailMergeTests
         Execute("INSERT INTO mail_merge_layout_master VALUES ('TRIAL','TRIAL01','L01','請求書','seikyu.xlsx','',1,'False')")
         Dim objCaptions As String() = Nothing
 
-        InViewer(Of frmMailMergeReportViewer)(
+        InViewer(New frmMailMergeReportViewer,
             Sub(v)
                 WhenShown(Of frmMailMergeReportEdit)(
                     Sub(f)
@@ -104,7 +82,7 @@ Public Class MailMergeTests
                         f.txtReportFileName.Text = "out.xlsx"
                         f.cboLayoutDirectory.SelectedValue = "LAYOUT"
                         f.cboLayout.SelectedValue = "L01"
-                        WhenShown(Of frmDataFileViewer)(Sub(d) DoubleClick(d.DataGridView1, 0))
+                        WhenShown(Of frmDataFileViewer)(Sub(d) DoubleClickRow(d.DataGridView1, 0))
                         f.cmdDataFile.PerformClick()
                         f.cmdSave.PerformClick()
                     End Sub)
@@ -123,7 +101,7 @@ Public Class MailMergeTests
                         f.txtReportName.Text = "請求書出力２"
                         f.cmdSave.PerformClick()
                     End Sub)
-                DoubleClick(v.DataGridView1, 0)
+                DoubleClickRow(v.DataGridView1, 0)
             End Sub)
 
         Assert.Equal({"M01|請求書出力２|REPORT|out.xlsx|LAYOUT|TRIAL|TRIAL01|L01|1"},
@@ -144,11 +122,9 @@ Public Class MailMergeTests
         Assert.Equal("/tmp/PrintManager/Report/out.xlsx", objRow("REPORT_FILE"))
         Assert.Equal(7, objCaptions.Length)
 
-        InViewer(Of frmMailMergeReportViewer)(
+        InViewer(New frmMailMergeReportViewer,
             Sub(v)
-                v.DataGridView1.CurrentCell = v.DataGridView1.Rows(0).Cells("コード")
-                AnswerMessage(DialogResult.Yes)
-                v.cmdDelete.PerformClick()
+                DeleteRow(v.DataGridView1, 0, v.cmdDelete)
             End Sub)
         Assert.Empty(Values("SELECT * FROM mail_merge_report_table"))
     End Sub

@@ -7,44 +7,10 @@ Public Class MasterTests
         NewDatabase()
     End Sub
 
-    ''' <summary>画面 T が開いたら avAction を実行して閉じ、画面を開く。</summary>
-    Private Shared Sub InViewer(Of T As {frmBase, New})(ByVal avAction As Action(Of T))
-        WhenShown(Of T)(
-            Sub(v)
-                avAction(v)
-                v.Close()
-            End Sub)
-        Using objViewer As New T
-            objViewer.ShowDialog()
-        End Using
-    End Sub
-
-    ''' <summary>編集画面が開いたら項目を入れて保存する。</summary>
-    Private Shared Sub WhenEditing(ByVal avFill As Action(Of frmRowEdit))
-        WhenShown(Of frmRowEdit)(
-            Sub(f)
-                avFill(f)
-                f.cmdSave.PerformClick()
-                If f.DialogResult = DialogResult.None Then f.cmdCancel.PerformClick()
-            End Sub)
-    End Sub
-
     Private Shared Sub EditRow(ByVal avGrid As DataGridView, ByVal intRow As Integer, ByVal avFill As Action(Of frmRowEdit))
-        avGrid.CurrentCell = avGrid.Rows(intRow).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
-        WhenEditing(avFill)
-        Raise(avGrid, "CellDoubleClick", New DataGridViewCellEventArgs(0, intRow))
+        WhenRowEdit(avFill)
+        DoubleClickRow(avGrid, intRow)
     End Sub
-
-    Private Shared Sub DeleteRow(ByVal avGrid As DataGridView, ByVal intRow As Integer, ByVal avDelete As Button)
-        avGrid.CurrentCell = avGrid.Rows(intRow).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
-        AnswerMessage(DialogResult.Yes)
-        avDelete.PerformClick()
-    End Sub
-
-    Private Shared Function GridRows(ByVal avGrid As DataGridView, ParamArray strColumns() As String) As String()
-        Return avGrid.Rows.Cast(Of DataGridViewRow)().Select(
-            Function(r) String.Join("|", strColumns.Select(Function(c) r.Cells(c).Value.ToString()))).ToArray()
-    End Function
 
     Private Shared Sub Fill(ByVal f As frmRowEdit, ByVal strCode As String, ByVal strName As String, Optional ByVal bolInvalid As Boolean = False)
         f.txtCode.Text = strCode
@@ -58,23 +24,23 @@ Public Class MasterTests
         Dim strAdded As String() = Nothing
         Dim strSubSystems As String() = Nothing
 
-        InViewer(Of frmSystemViewer)(
+        InViewer(New frmSystemViewer,
             Sub(v)
-                WhenEditing(Sub(f) Fill(f, "SALES", "販売"))
+                WhenRowEdit(Sub(f) Fill(f, "SALES", "販売"))
                 v.cmdAdd.PerformClick()
-                WhenEditing(Sub(f) Fill(f, "STOCK", "在庫"))
+                WhenRowEdit(Sub(f) Fill(f, "STOCK", "在庫"))
                 v.cmdAdd.PerformClick()
-                WhenEditing(Sub(f) Fill(f, "TRIAL", "重複"))
+                WhenRowEdit(Sub(f) Fill(f, "TRIAL", "重複"))
                 AnswerMessage()
                 v.cmdAdd.PerformClick()
                 EditRow(v.DataGridView1, 0, Sub(f) f.txtName.Text = "販売管理")
                 DeleteRow(v.DataGridView1, 1, v.cmdDelete)
                 strSystems = GridRows(v.DataGridView1, "コード", "システム名称", "無効")
 
-                v.DataGridView1.CurrentCell = v.DataGridView1.Rows(0).Cells("コード")
-                WhenEditing(Sub(f) Fill(f, "S01", "受注"))
+                SelectRow(v.DataGridView1, 0)
+                WhenRowEdit(Sub(f) Fill(f, "S01", "受注"))
                 v.cmdSubAdd.PerformClick()
-                WhenEditing(Sub(f) Fill(f, "S02", "出荷", True))
+                WhenRowEdit(Sub(f) Fill(f, "S02", "出荷", True))
                 v.cmdSubAdd.PerformClick()
                 strAdded = GridRows(v.DataGridView2, "コード", "サブシステム名称", "無効")
                 EditRow(v.DataGridView2, 0, Sub(f) f.numOrder.Value = 5)
@@ -92,19 +58,19 @@ Public Class MasterTests
     Public Sub UsersAreMaintainedAndCanLogIn()
         Dim strUsers As String() = Nothing
 
-        InViewer(Of frmUserViewer)(
+        InViewer(New frmUserViewer,
             Sub(v)
-                WhenEditing(Sub(f)
+                WhenRowEdit(Sub(f)
                                 Fill(f, "USER01", "山田")
                                 f.txtValue.Text = "pass1"
                             End Sub)
                 v.cmdAdd.PerformClick()
-                WhenEditing(Sub(f)
+                WhenRowEdit(Sub(f)
                                 Fill(f, "USER02", "鈴木")
                                 f.chkAdmin.Checked = True
                             End Sub)
                 v.cmdAdd.PerformClick()
-                WhenEditing(Sub(f) Fill(f, "ADMIN", "重複"))
+                WhenRowEdit(Sub(f) Fill(f, "ADMIN", "重複"))
                 AnswerMessage()
                 v.cmdAdd.PerformClick()
                 EditRow(v.DataGridView1, 1, Sub(f) f.txtValue.Text = "pass2")
@@ -132,21 +98,21 @@ Public Class MasterTests
         Dim strConfig As String() = Nothing
         Dim strDirectories As String() = Nothing
 
-        InViewer(Of frmConfigViewer)(
+        InViewer(New frmConfigViewer,
             Sub(v)
-                WhenEditing(Sub(f)
+                WhenRowEdit(Sub(f)
                                 Fill(f, "DIRECTORY", "入力")
                                 f.txtSubCode.Text = "INPUT"
                                 f.txtValue.Text = "/srv/in/"
                             End Sub)
                 v.cmdAdd.PerformClick()
-                WhenEditing(Sub(f)
+                WhenRowEdit(Sub(f)
                                 Fill(f, "DIRECTORY", "出力")
                                 f.txtSubCode.Text = "OUTPUT"
                                 f.txtValue.Text = "/srv/out/"
                             End Sub)
                 v.cmdAdd.PerformClick()
-                WhenEditing(Sub(f)
+                WhenRowEdit(Sub(f)
                                 Fill(f, "DIRECTORY", "重複")
                                 f.txtSubCode.Text = "DATA"
                             End Sub)

@@ -8,40 +8,11 @@ Public Class ReportTests
         Execute("INSERT INTO data_file_table VALUES (1,'MONITOR','m.csv','DATA','d.csv','BACKUP','b.csv','ERROR','e.csv','LOG','l.log','',1,'False')")
     End Sub
 
-    Private Shared Sub InViewer(Of T As {frmBase, New})(ByVal avAction As Action(Of T))
-        WhenShown(Of T)(
-            Sub(v)
-                avAction(v)
-                v.Close()
-            End Sub)
-        Using objViewer As New T
-            objViewer.ShowDialog()
-        End Using
-    End Sub
-
-    Private Shared Sub WhenRowEdit(ByVal avFill As Action(Of frmRowEdit))
-        WhenShown(Of frmRowEdit)(
-            Sub(f)
-                avFill(f)
-                f.cmdSave.PerformClick()
-                If f.DialogResult = DialogResult.None Then f.cmdCancel.PerformClick()
-            End Sub)
-    End Sub
-
-    Private Shared Sub DoubleClick(ByVal avGrid As DataGridView, ByVal intRow As Integer)
-        avGrid.CurrentCell = avGrid.Rows(intRow).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
-        Raise(avGrid, "CellDoubleClick", New DataGridViewCellEventArgs(0, intRow))
-    End Sub
-
-    Private Shared Function Values(ByVal strSQL As String) As String()
-        Return Query(strSQL).Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray)).ToArray()
-    End Function
-
     <Fact>
     Public Sub PrintItemsAreMaintained()
         Dim strItems As String() = Nothing
 
-        InViewer(Of frmPrintItemViewer)(
+        InViewer(New frmPrintItemViewer,
             Sub(v)
                 WhenRowEdit(Sub(f)
                                 f.txtCode.Text = "P01"
@@ -73,7 +44,7 @@ Public Class ReportTests
         Dim strReports As String() = Nothing
         Dim objItemColor As Color
 
-        InViewer(Of frmReportViewer)(
+        InViewer(New frmReportViewer,
             Sub(v)
                 ' 作る：項目 2 つ、線 1 本、画像 1 つ
                 WhenShown(Of frmReportEdit)(
@@ -84,7 +55,7 @@ Public Class ReportTests
                         f.cboPaperSize.Text = "A4"
                         f.cboOrientation.SelectedValue = "1"
                         f.numOffsetX.Value = 3
-                        WhenShown(Of frmDataFileViewer)(Sub(d) DoubleClick(d.DataGridView1, 0))
+                        WhenShown(Of frmDataFileViewer)(Sub(d) DoubleClickRow(d.DataGridView1, 0))
                         f.cmdDataFile.PerformClick()
                         WhenRowEdit(Sub(r)
                                         r.cboItem.SelectedValue = "P01"
@@ -133,19 +104,19 @@ Public Class ReportTests
         Assert.Equal({"試用システム", "請求書", "横", "/tmp/PrintManager/Data/d.csv"}, {objData("SYSTEM_NAME"), objData("REPORT_NAME"), objData("ORIENTATION"), objData("DATA_FILE")})
 
         ' 直す：項目 P01 を P03 に変え（REPORT_ITEM_CD_ORG で更新）、線を消す
-        InViewer(Of frmReportViewer)(
+        InViewer(New frmReportViewer,
             Sub(v)
                 WhenShown(Of frmReportEdit)(
                     Sub(f)
                         f.txtReportName.Text = "請求書２"
                         WhenRowEdit(Sub(r) r.cboItem.SelectedValue = "P03")
-                        DoubleClick(f.grdItem, 0)
+                        DoubleClickRow(f.grdItem, 0)
                         f.tabParts.SelectedTab = f.tabLine
-                        f.grdLine.CurrentCell = f.grdLine.Rows(0).Cells("線種")
+                        SelectRow(f.grdLine, 0)
                         f.cmdLineDelete.PerformClick()
                         f.cmdSave.PerformClick()
                     End Sub)
-                DoubleClick(v.DataGridView1, 0)
+                DoubleClickRow(v.DataGridView1, 0)
             End Sub)
 
         Assert.Equal({"請求書２"}, Values("SELECT REPORT_NAME FROM report_table"))
@@ -153,11 +124,9 @@ Public Class ReportTests
         Assert.Empty(Values("SELECT * FROM report_line_table"))
 
         ' 消す：帳票とその項目・画像
-        InViewer(Of frmReportViewer)(
+        InViewer(New frmReportViewer,
             Sub(v)
-                v.DataGridView1.CurrentCell = v.DataGridView1.Rows(0).Cells("コード")
-                AnswerMessage(DialogResult.Yes)
-                v.cmdDelete.PerformClick()
+                DeleteRow(v.DataGridView1, 0, v.cmdDelete)
             End Sub)
 
         Assert.Empty(Values("SELECT REPORT_CD FROM report_table UNION ALL SELECT REPORT_CD FROM report_item_table UNION ALL SELECT REPORT_CD FROM report_image_table"))
@@ -165,7 +134,7 @@ Public Class ReportTests
 
     <Fact>
     Public Sub ReportWithoutANameIsNotSaved()
-        InViewer(Of frmReportViewer)(
+        InViewer(New frmReportViewer,
             Sub(v)
                 WhenShown(Of frmReportEdit)(
                     Sub(f)

@@ -79,6 +79,57 @@ Friend Module TestSupport
         If objError IsNot Nothing Then Throw New Exception("program failed", objError)
     End Sub
 
+    ''' <summary>画面が開いたら avAction を実行して閉じる、として画面を開く。</summary>
+    Friend Sub InViewer(Of T As Form)(ByVal avViewer As T, ByVal avAction As Action(Of T))
+        WhenShown(Of T)(
+            Sub(v)
+                avAction(v)
+                v.Close()
+            End Sub)
+        Using avViewer
+            avViewer.ShowDialog()
+        End Using
+    End Sub
+
+    ''' <summary>行の編集画面が開いたら項目を入れて保存する（保存できなければ閉じる）。</summary>
+    Friend Sub WhenRowEdit(ByVal avFill As Action(Of PrintManager.frmRowEdit))
+        WhenShown(Of PrintManager.frmRowEdit)(
+            Sub(f)
+                avFill(f)
+                f.cmdSave.PerformClick()
+                If f.DialogResult = DialogResult.None Then f.cmdCancel.PerformClick()
+            End Sub)
+    End Sub
+
+    ''' <summary>グリッドの行を選ぶ。</summary>
+    Friend Sub SelectRow(ByVal avGrid As DataGridView, ByVal intRow As Integer)
+        avGrid.CurrentCell = avGrid.Rows(intRow).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
+    End Sub
+
+    ''' <summary>グリッドの行をダブルクリックする。</summary>
+    Friend Sub DoubleClickRow(ByVal avGrid As DataGridView, ByVal intRow As Integer)
+        SelectRow(avGrid, intRow)
+        Raise(avGrid, "CellDoubleClick", New DataGridViewCellEventArgs(0, intRow))
+    End Sub
+
+    ''' <summary>グリッドの行を選んで削除ボタンを押し、確認に Yes と答える。</summary>
+    Friend Sub DeleteRow(ByVal avGrid As DataGridView, ByVal intRow As Integer, ByVal avDelete As Button)
+        SelectRow(avGrid, intRow)
+        AnswerMessage(DialogResult.Yes)
+        avDelete.PerformClick()
+    End Sub
+
+    ''' <summary>グリッドの各行の、指定の列の値（| でつなぐ）</summary>
+    Friend Function GridRows(ByVal avGrid As DataGridView, ParamArray strColumns() As String) As String()
+        Return avGrid.Rows.Cast(Of DataGridViewRow)().Select(
+            Function(r) String.Join("|", strColumns.Select(Function(c) r.Cells(c).Value.ToString()))).ToArray()
+    End Function
+
+    ''' <summary>SQL の結果の各行（| でつなぐ）</summary>
+    Friend Function Values(ByVal strSQL As String) As String()
+        Return Query(strSQL).Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray)).ToArray()
+    End Function
+
     ''' <summary>条件が満たされるまでメッセージを処理する。</summary>
     Friend Sub PumpUntil(ByVal avCondition As Func(Of Boolean), Optional ByVal avSeconds As Integer = 10)
         Dim dtmLimit As Date = Now.AddSeconds(avSeconds)
