@@ -23,6 +23,7 @@ Public Class clsPrinter
 
         Using objProcess As Process = Process.Start(New ProcessStartInfo("lpoptions", String.Format("-d ""{0}""", avPrinterName)) With {
                                                         .UseShellExecute = False, .RedirectStandardOutput = True})
+            objProcess.StandardOutput.ReadToEnd()
             objProcess.WaitForExit()
         End Using
     End Sub
