@@ -15,7 +15,7 @@ Public Class DataFileTests
                 f.cboLogDirectory.SelectedValue = "LOG"
                 f.txtLogFileName.Text = "print.log"
                 If strRemark IsNot Nothing Then f.txtRemark.Text = strRemark
-                f.numOrder.Value = 2
+                f.numOrder.Text = "3"
                 f.cmdSave.PerformClick()
             End Sub)
     End Sub
@@ -45,6 +45,7 @@ Public Class DataFileTests
         Assert.Equal({"/tmp/PrintManager/Data/a.csv|/tmp/PrintManager/Log/print.log|", "/tmp/PrintManager/Data/b.csv|/tmp/PrintManager/Log/print.log|"}, strAdded)
         Assert.Equal({"/tmp/PrintManager/Data/a2.csv|/tmp/PrintManager/Log/print.log|修正", "/tmp/PrintManager/Data/b.csv|/tmp/PrintManager/Log/print.log|"}, strEdited)
         Assert.Equal({"/tmp/PrintManager/Data/a2.csv|/tmp/PrintManager/Log/print.log|修正"}, strDeleted)
+        Assert.Equal({"3"}, Values("SELECT ORDER_NUMBER FROM data_file_table"))
         Assert.Equal({"選択した行を削除しますか？"}, Messages)
         ' 保存した行は、監視の対象（INVALID_FLG 'False'）になる
         Assert.Equal("/tmp/PrintManager/Data/a2.csv", New PrintExecute.clsDataFileTable().GetMonitorData().Rows(0)("DATA_FILE"))

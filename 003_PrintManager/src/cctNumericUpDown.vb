@@ -31,6 +31,12 @@ Public Class cctNumericUpDown
         End Get
     End Property
 
+    Protected Overrides Sub OnTextChanged(e As EventArgs)
+        ' Mono does not mark the first text change as an edit, so Value would not take it.
+        MyBase.OnTextChanged(e)
+        UserEdit = True
+    End Sub
+
     Private Sub cctNumericUpDown_Enter(sender As Object, e As EventArgs) Handles Me.Enter
         ' Selects all text on entry so typing replaces the value.
         Me.Select(0, Me.Text.Length)
