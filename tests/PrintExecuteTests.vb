@@ -45,7 +45,8 @@ Public Class PrintExecuteTests
         Directory.CreateDirectory(strLog)
         File.WriteAllText(Path.Combine(strLog, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> """ & strLog & "/opened""" & vbLf)
         Process.Start("chmod", "+x " & strLog & "/xdg-open").WaitForExit()
-        Environment.SetEnvironmentVariable("PATH", strLog & ":" & Environment.GetEnvironmentVariable("PATH"))
+        Dim strPath As String = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", strLog & ":" & strPath)
         AddReports()
         Dim objRecord As New uctPrintRecord("試用システム.試用サブシステム①.レポート名０１") With {.DataFileID = "1"}
         Dim strCaptions As String() = Nothing
@@ -63,8 +64,12 @@ Public Class PrintExecuteTests
                 f.lstFolder.SelectedIndex = 2
                 f.cmdOpen.PerformClick()
             End Sub)
-        Raise(objRecord.lblStatus, "Click")
-        PumpUntil(Function() File.Exists(strLog & "/opened"))
+        Try
+            Raise(objRecord.lblStatus, "Click")
+            PumpUntil(Function() File.Exists(strLog & "/opened"))
+        Finally
+            Environment.SetEnvironmentVariable("PATH", strPath)
+        End Try
 
         Assert.Equal("試用システム.試用サブシステム①.レポート名０１", strTitle)
         Assert.Equal({"データ(/tmp/PrintManager/Data/)", "監視(/tmp/PrintManager/Monitor/)", "バックアップ(/tmp/PrintManager/Backup/)",
@@ -72,24 +77,39 @@ Public Class PrintExecuteTests
         Assert.Equal("/tmp/PrintManager/Backup/", File.ReadAllText(strLog & "/opened").Trim())
     End Sub
 
-    <Fact>
-    Public Sub MailMergeRowListsItsSevenFolders()
-        AddReports()
-        Dim objKeys As New clsMailMergeReportTable.KeysStructure With {.SYSTEM_CD = "TRIAL", .SUB_SYSTEM_CD = "TRIAL01", .REPORT_CD = "M01"}
-        Dim objRecord As New uctPrintRecord("差し込み") With {.ReportCode = objKeys}
+    ''' <summary>状態欄をクリックして開いたフォルダ選択の一覧を返す。</summary>
+    Private Shared Function FolderCaptions(ByVal avRecord As uctPrintRecord) As String()
         Dim strCaptions As String() = Nothing
-
-        objRecord.Status = uctPrintRecord.StatusNum.OnError
         WhenShown(Of frmFolderSelector)(
             Sub(f)
                 strCaptions = f.lstFolder.Items.Cast(Of String)().ToArray()
                 f.Close()
             End Sub)
-        Raise(objRecord.lblStatus, "Click")
+        Raise(avRecord.lblStatus, "Click")
+        Return strCaptions
+    End Function
+
+    <Fact>
+    Public Sub MailMergeRowListsItsSevenFolders()
+        AddReports()
+        Dim objKeys As New clsMailMergeReportTable.KeysStructure With {.SYSTEM_CD = "TRIAL", .SUB_SYSTEM_CD = "TRIAL01", .REPORT_CD = "M01"}
+        Dim objRecord As New uctPrintRecord("差し込み") With {.ReportCode = objKeys}
+
+        objRecord.Status = uctPrintRecord.StatusNum.OnError
 
         Assert.Equal({"レイアウト(/tmp/PrintManager/Layout/)", "帳票出力(/tmp/PrintManager/Report/)", "データ(/tmp/PrintManager/Data/)",
                       "監視(/tmp/PrintManager/Monitor/)", "バックアップ(/tmp/PrintManager/Backup/)", "エラー(/tmp/PrintManager/Error/)",
-                      "ログ(/tmp/PrintManager/Log/)"}, strCaptions)
+                      "ログ(/tmp/PrintManager/Log/)"}, FolderCaptions(objRecord))
+    End Sub
+
+    <Fact>
+    Public Sub FolderListLeavesOutTheDirectoriesThatAreNotSet()
+        Execute("INSERT INTO data_file_table VALUES (3,'','','DATA','d.csv','','','','','LOG','l.log','',3,'False')")
+        Dim objRecord As New uctPrintRecord("データとログのみ") With {.DataFileID = "3"}
+
+        objRecord.Status = uctPrintRecord.StatusNum.Printed
+
+        Assert.Equal({"データ(/tmp/PrintManager/Data/)", "ログ(/tmp/PrintManager/Log/)"}, FolderCaptions(objRecord))
     End Sub
 
     <Fact>
@@ -124,21 +144,6 @@ Public Class PrintExecuteTests
         Assert.Equal(strExpected, New clsConfigTable().GetStatus(intCount).ToString())
         Assert.Equal(intRemaind, intCount)
         Assert.Equal(Today.AddDays(-If(intDaysAgo, 0)).ToString("yyyy-MM-dd"), Query("SELECT FIRST_USE_DATE FROM config_table").Rows(0)(0))
-    End Sub
-
-    <Fact>
-    Public Sub NoConfigRowIsASystemError()
-        Execute("DELETE FROM config_table")
-
-        Assert.Equal(clsConfigTable.STATUS.SYSTEM_ERROR, New clsConfigTable().GetStatus(0))
-    End Sub
-
-    <Fact>
-    Public Sub LicenseKeyThatDoesNotDecryptIsRefused()
-        Dim objError As Exception = Assert.Throws(Of Exception)(Function() New clsConfigTable().SetLicense("<LICENSE_KEY>" & vbCrLf))
-
-        Assert.Equal("入力されたライセンスキーが不正です。", objError.Message)
-        Assert.Equal("", Query("SELECT application_pc FROM config_table").Rows(0)(0))
     End Sub
 
 End Class

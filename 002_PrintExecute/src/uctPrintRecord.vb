@@ -36,7 +36,7 @@ Public Class uctPrintRecord
                 If dtFolders IsNot Nothing AndAlso dtFolders.Rows.Count > 0 Then
                     ' This reads at most five caption and folder pairs from the first row only.
                     For lngIdx = 0 To 4
-                        If dtFolders.Rows(0)(lngIdx) IsNot Nothing Then
+                        If Not IsDBNull(dtFolders.Rows(0)(lngIdx * 2 + 1)) Then
                             ' Each kept pair grows the array by one. With no rows, Folders keeps
                             ' whatever it held before.
                             ReDim Preserve Folders(lngCnt)
@@ -70,7 +70,7 @@ Public Class uctPrintRecord
                 If dtFolders IsNot Nothing AndAlso dtFolders.Rows.Count > 0 Then
                     ' Same pair layout as DataFileID, but up to seven pairs.
                     For lngIdx = 0 To 6
-                        If dtFolders.Rows(0)(lngIdx) IsNot Nothing Then
+                        If Not IsDBNull(dtFolders.Rows(0)(lngIdx * 2 + 1)) Then
                             ReDim Preserve Folders(lngCnt)
                             Folders(lngCnt).Caption = dtFolders.Rows(0)(lngIdx * 2).ToString()
                             Folders(lngCnt).FolderName = dtFolders.Rows(0)(lngIdx * 2 + 1).ToString
