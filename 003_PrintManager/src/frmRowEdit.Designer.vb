@@ -315,7 +315,7 @@ Partial Class frmRowEdit
         Me.uctStyle.Visible = False
         Me.uctStyle.Location = New System.Drawing.Point(120, 379)
         Me.uctStyle.Name = "uctStyle"
-        Me.uctStyle.Size = New System.Drawing.Size(300, 22)
+        Me.uctStyle.Size = New System.Drawing.Size(420, 22)
         Me.uctStyle.TabIndex = 27
         '
         'lblColor
@@ -391,7 +391,7 @@ Partial Class frmRowEdit
         '
         'cmdSave
         '
-        Me.cmdSave.Location = New System.Drawing.Point(234, 557)
+        Me.cmdSave.Location = New System.Drawing.Point(354, 557)
         Me.cmdSave.Name = "cmdSave"
         Me.cmdSave.Size = New System.Drawing.Size(90, 30)
         Me.cmdSave.TabIndex = 36
@@ -401,7 +401,7 @@ Partial Class frmRowEdit
         'cmdCancel
         '
         Me.cmdCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
-        Me.cmdCancel.Location = New System.Drawing.Point(330, 557)
+        Me.cmdCancel.Location = New System.Drawing.Point(450, 557)
         Me.cmdCancel.Name = "cmdCancel"
         Me.cmdCancel.Size = New System.Drawing.Size(90, 30)
         Me.cmdCancel.TabIndex = 37
@@ -418,7 +418,7 @@ Partial Class frmRowEdit
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
-        Me.ClientSize = New System.Drawing.Size(432, 599)
+        Me.ClientSize = New System.Drawing.Size(552, 599)
         Me.Controls.Add(Me.cmdCancel)
         Me.Controls.Add(Me.cmdSave)
         Me.Controls.Add(Me.chkInvalid)
