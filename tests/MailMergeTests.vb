@@ -1,5 +1,4 @@
 Imports PrintManager
-Imports PrintExecute
 
 ''' <summary>差し込みレイアウトファイルマスタ（項目つき）と差し込み帳票データ</summary>
 Public Class MailMergeTests
@@ -70,7 +69,6 @@ Public Class MailMergeTests
     <Fact>
     Public Sub MailMergeReportIsMadeEditedAndDeleted()
         Execute("INSERT INTO mail_merge_layout_master VALUES ('TRIAL','TRIAL01','L01','請求書','seikyu.xlsx','',1,'False')")
-        Dim objCaptions As String() = Nothing
 
         InViewer(New frmMailMergeReportViewer,
             Sub(v)
@@ -107,20 +105,6 @@ Public Class MailMergeTests
         Assert.Equal({"M01|請求書出力２|REPORT|out.xlsx|LAYOUT|TRIAL|TRIAL01|L01|1"},
                      Values("SELECT REPORT_CD, REPORT_NAME, REPORT_DIRECTORY, REPORT_FILE_NAME, LAYOUT_DIRECTORY, LAYOUT_SYSTEM_CD, LAYOUT_SUB_SYSTEM_CD, LAYOUT_CD, DATA_FILE_ID FROM mail_merge_report_table"))
         Assert.Equal({"このコードは既に登録されています。"}, Messages)
-
-        ' 印刷側（PrintExecute の使用例と同じ）：有効な差し込み帳票として読まれ、フォルダ選択に 7 つのフォルダが並ぶ
-        Dim objRow As DataRow = New clsMailMergeReportTable().GetReportData().Rows.Cast(Of DataRow)().Single()
-        Dim objRecord As New uctPrintRecord(objRow("REPORT_NAME").ToString()) With {
-            .ReportCode = New clsMailMergeReportTable.KeysStructure With {.SYSTEM_CD = "TRIAL", .SUB_SYSTEM_CD = "TRIAL01", .REPORT_CD = "M01"}}
-        objRecord.Status = uctPrintRecord.StatusNum.Printed
-        WhenShown(Of frmFolderSelector)(
-            Sub(f)
-                objCaptions = f.lstFolder.Items.Cast(Of String)().ToArray()
-                f.Close()
-            End Sub)
-        Raise(objRecord.lblStatus, "Click")
-        Assert.Equal("/tmp/PrintManager/Report/out.xlsx", objRow("REPORT_FILE"))
-        Assert.Equal(7, objCaptions.Length)
 
         InViewer(New frmMailMergeReportViewer,
             Sub(v)

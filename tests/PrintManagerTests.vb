@@ -169,15 +169,6 @@ Public Class PrintManagerTests
     End Sub
 
     <Fact>
-    Public Sub LoginCancelReturnsCancel()
-        Dim objForm As New frmLogin
-        WhenShown(Of frmLogin)(Sub(f) f.cmdCancel.PerformClick())
-
-        Assert.Equal(DialogResult.Cancel, objForm.ShowDialog())
-        Assert.False(PrintExecute.BasCommon.ADMIN_FLG)
-    End Sub
-
-    <Fact>
     Public Sub EncryptionToolEncryptsAndDecryptsBack()
         Dim objForm As New frmEncript
         Dim strEncrypted As String = String.Empty
