@@ -123,7 +123,8 @@ Public Class ReportTests
         Assert.Equal({"P02|合計|0|0|0|#000000", "P03||10.5|20|5|#FF0000"}, Values("SELECT REPORT_ITEM_CD, FIXED_STRING, X_POS, Y_POS, FONT_STYLE, FONT_COLOR FROM report_item_table ORDER BY 1"))
         Assert.Empty(Values("SELECT * FROM report_line_table"))
 
-        ' 消す：帳票とその項目・画像
+        ' 消す：帳票とその項目・画像（印字項目マスタから消えた P02 の項目も）
+        Execute("DELETE FROM PRINT_ITEM_MASTER WHERE PRINT_ITEM_CD = 'P02'")
         InViewer(New frmReportViewer,
             Sub(v)
                 DeleteRow(v.DataGridView1, 0, v.cmdDelete)

@@ -53,7 +53,7 @@ Public Class frmReportViewer
 
         If DataGridView1.CurrentRow Is Nothing OrElse Not ConfirmDelete() Then Exit Sub
 
-        For Each objRow As DataRow In objSQLite.GetDataTable(objItem.GetViewerSql(objItemKeys)).Rows
+        For Each objRow As DataRow In objItem.GetRecord(objItemKeys).Rows
             objItemKeys.REPORT_ITEM_CD = objRow("REPORT_ITEM_CD").ToString()
             objItem.DelRecord(objItemKeys)
         Next
