@@ -70,6 +70,7 @@ Public Class ErrorMessageReceiverTests
     <Theory>
     <InlineData("2345", "ポート番号の変更を行いました。" & vbCrLf & "一旦プログラムを終了します。", True)>
     <InlineData("abc", "入力したポート番号が不正です。" & vbCrLf & "プログラムを終了します。", False)>
+    <InlineData("70000", "入力したポート番号が不正です。" & vbCrLf & "プログラムを終了します。", False)>
     Public Sub DoubleClickOnTheStatusBarAsksForAPort(strInput As String, strMessage As String, bolSaved As Boolean)
         Settings.RECEIVE_PORT = FreePort()
         Dim intFirst As Integer = Settings.RECEIVE_PORT

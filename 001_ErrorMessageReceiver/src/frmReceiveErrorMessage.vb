@@ -13,7 +13,7 @@ Public Class frmReceiveErrorMessage
       If Integer.TryParse(My.Settings.RECEIVE_PORT, port_num) = False Then
         ' ポート番号の入力を求める
         msg = "ポート番号を入力してください。"
-        If Integer.TryParse(InputBox(msg, Me.Text, "2001"), port_num) = False Then
+        If Integer.TryParse(InputBox(msg, Me.Text, "2001"), port_num) = False OrElse port_num <= IPEndPoint.MinPort OrElse port_num > IPEndPoint.MaxPort Then
           ' キャンセルorエラー入力時は、終了
           msg = "入力したポート番号が不正です。" & vbCrLf & "プログラムを終了します。"
           Exit Try
@@ -68,11 +68,11 @@ Public Class frmReceiveErrorMessage
     Dim rcvMsg As String = Encoding.UTF8.GetString(rcvBytes)
     Dim sendStr As String
     sendStr = String.Format("{0} {1}", DateTime.Now.ToString("yyyy/MM/dd HH:mm:ss"), rcvMsg)
-    ' This callback runs off the UI thread, so the text is handed to the form's thread with
-    ' BeginInvoke.
+    ' This callback runs off the UI thread, so the text and the window state are handed to the
+    ' form's thread with BeginInvoke.
     RichTextBox1.BeginInvoke(New Action(Of String)(AddressOf ShowReceivedString), sendStr)
 
-    Me.WindowState = FormWindowState.Normal
+    Me.BeginInvoke(New Action(Sub() Me.WindowState = FormWindowState.Normal))
 
     ' Re-arming after each datagram keeps the listener going; if this is skipped, only the first
     ' message is ever shown.
@@ -105,7 +105,7 @@ Public Class frmReceiveErrorMessage
     Try
       ' ポート番号の入力を求める
       msg = "ポート番号を入力してください。"
-      If Integer.TryParse(InputBox(msg, Me.Text, lblPort.Text), port_num) = False Then
+      If Integer.TryParse(InputBox(msg, Me.Text, lblPort.Text), port_num) = False OrElse port_num <= IPEndPoint.MinPort OrElse port_num > IPEndPoint.MaxPort Then
         ' キャンセルorエラー入力時は、終了
         msg = "入力したポート番号が不正です。" & vbCrLf & "プログラムを終了します。"
         Exit Try
