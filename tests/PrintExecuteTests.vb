@@ -118,6 +118,12 @@ Public Class PrintExecuteTests
         AddDataFile(2, "True")
         Execute("UPDATE data_file_table SET REMARK = '' WHERE DATA_FILE_ID = 2")
 
+        ' 別のシステムのレイアウトを使う差し込み帳票
+        Execute("INSERT INTO mail_merge_layout_master VALUES ('OTHER','OTHER01','L02','納品書','nohin.xls','',1,'False')")
+        Execute("INSERT INTO mail_merge_layout_item_master VALUES ('OTHER','OTHER01','L02','I02','納品先','',1,'False')")
+        Execute("INSERT INTO EXCEL_OUTPUT_LAYOUT_CELL_POS_MASTER VALUES ('OTHER','OTHER01','L02','I02','C01','納品先','C3',3,3,2)")
+        Execute("INSERT INTO mail_merge_report_table VALUES ('TRIAL','TRIAL01','M03','納品書出力','REPORT','n.xls','LAYOUT','OTHER','OTHER01','L02',1,'',3,'False')")
+
         Dim objMonitor As DataTable = New clsDataFileTable().GetMonitorData()
         Dim objReport As DataTable = New clsReportTable().GetReportData()
         Dim objMailMerge As DataTable = New clsMailMergeReportTable().GetReportData()
@@ -126,11 +132,24 @@ Public Class PrintExecuteTests
         Assert.Equal("/tmp/PrintManager/Data/d.csv", objMonitor.Rows.Cast(Of DataRow)().Single()("DATA_FILE"))
         Assert.Equal("レポート名０１", objReport.Rows.Cast(Of DataRow)().Single()("REPORT_NAME"))
         Assert.Equal("/tmp/PrintManager/Monitor/m.csv", objReport.Rows(0)("MONITOR_FILE"))
-        Dim objRow As DataRow = objMailMerge.Rows.Cast(Of DataRow)().Single()
+        Dim objRow As DataRow = objMailMerge.Rows(0)
         Assert.Equal({"請求書出力", "XLS", "/tmp/PrintManager/Report/out.xlsx", "/tmp/PrintManager/Layout/seikyu.xlsx"},
                      {objRow("REPORT_NAME"), objRow("OUTPUT_TYPE"), objRow("REPORT_FILE"), objRow("LAYOUT_FILE")})
-        objRow = objExcel.Rows.Cast(Of DataRow)().Single()
-        Assert.Equal({"M01", "請求先", "B2"}, {objRow("REPORT_CD"), objRow("ITEM_NAME"), objRow("CELL_NAME")})
+        Assert.Equal({"M01", "M03"}, objMailMerge.Rows.Cast(Of DataRow)().Select(Function(r) r("REPORT_CD")))
+        Assert.Equal({"M01|請求先|B2", "M03|納品先|C3"}, objExcel.Rows.Cast(Of DataRow)().Select(Function(r) String.Format("{0}|{1}|{2}", r("REPORT_CD"), r("ITEM_NAME"), r("CELL_NAME"))))
+    End Sub
+
+    <Fact>
+    Public Sub GetRecordWithoutKeysListsEveryRowAndWithKeysItsOwn()
+        AddReports()
+        Execute("INSERT INTO report_image_table VALUES ('TRIAL','TRIAL01','R01',1,'logo.png',0,50,0,30,'',1,'False')")
+        Dim objImageKeys As New clsReportImageTable.KeysStructure With {.SYSTEM_CD = "TRIAL", .SUB_SYSTEM_CD = "TRIAL01", .REPORT_CD = "R01", .REPORT_IMAGE_ID = 1}
+
+        Assert.Equal({2, 1, 1, 1, 2, 1}, {New clsReportTable().GetRecord().Rows.Count, New clsDataFileTable().GetRecord().Rows.Count,
+                                          New clsMailMergeLayoutMaster().GetRecord().Rows.Count, New clsMailMergeLayoutItemMaster().GetRecord().Rows.Count,
+                                          New clsMailMergeReportTable().GetRecord().Rows.Count, New clsReportImageTable().GetRecord().Rows.Count})
+        Assert.True(New clsReportImageTable().IsExist(objImageKeys))
+        Assert.Equal("R02", New clsReportTable().GetRecord(New clsReportTable.KeysStructure With {.SYSTEM_CD = "TRIAL", .SUB_SYSTEM_CD = "TRIAL01", .REPORT_CD = "R02"}).Rows(0)("REPORT_CD"))
     End Sub
 
     <Theory>

@@ -43,62 +43,69 @@ Public Class ReportTests
         Execute("INSERT INTO PRINT_ITEM_MASTER VALUES ('P01','請求先','',1,'False'), ('P02','金額','',2,'False'), ('P03','宛名','',3,'False')")
         Dim strReports As String() = Nothing
         Dim objItemColor As Color
+        Dim objCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
 
-        InViewer(New frmReportViewer,
-            Sub(v)
-                ' 作る：項目 2 つ、線 1 本、画像 1 つ
-                WhenShown(Of frmReportEdit)(
-                    Sub(f)
-                        f.txtReportCode.Text = "R01"
-                        f.txtReportName.Text = "請求書"
-                        f.cboPrinter.SelectedItem = "PDF"
-                        f.cboPaperSize.Text = "A4"
-                        f.cboOrientation.SelectedValue = "1"
-                        f.numOffsetX.Value = 3
-                        WhenShown(Of frmDataFileViewer)(Sub(d) DoubleClickRow(d.DataGridView1, 0))
-                        f.cmdDataFile.PerformClick()
-                        WhenRowEdit(Sub(r)
-                                        r.cboItem.SelectedValue = "P01"
-                                        r.numX1.Value = 10.5D
-                                        r.numY1.Value = 20
-                                        r.ColorValue = "#FF0000"
-                                        r.uctStyle.FontStyle = 5
-                                    End Sub)
-                        f.cmdItemAdd.PerformClick()
-                        WhenRowEdit(Sub(r)
-                                        r.cboItem.SelectedValue = "P02"
-                                        r.txtValue.Text = "合計"
-                                    End Sub)
-                        f.cmdItemAdd.PerformClick()
-                        f.tabParts.SelectedTab = f.tabLine
-                        WhenRowEdit(Sub(r)
-                                        r.cboLineType.SelectedValue = "1"
-                                        r.numX2.Value = 100
-                                        r.numSize.Value = 2
-                                    End Sub)
-                        f.cmdLineAdd.PerformClick()
-                        f.tabParts.SelectedTab = f.tabImage
-                        WhenRowEdit(Sub(r)
-                                        r.txtValue.Text = "logo.png"
-                                        r.numX2.Value = 50
-                                        r.numY2.Value = 30
-                                    End Sub)
-                        f.cmdImageAdd.PerformClick()
-                        f.tabParts.SelectedTab = f.tabItem
-                        Dim objFormat As New DataGridViewCellFormattingEventArgs(f.grdItem.Columns("色").Index, 0, "", GetType(String), New DataGridViewCellStyle())
-                        Raise(f.grdItem, "CellFormatting", objFormat)
-                        objItemColor = objFormat.CellStyle.BackColor
-                        f.cmdSave.PerformClick()
-                    End Sub)
-                v.cmdAdd.PerformClick()
-                strReports = v.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) String.Format("{0}|{1}|{2}", r.Cells("コード").Value, r.Cells("向き").Value, r.Cells("データファイル").Value)).ToArray()
-            End Sub)
+        ' 小数点がコンマのロケールで作る
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            InViewer(New frmReportViewer,
+                Sub(v)
+                    ' 作る：項目 2 つ、線 1 本、画像 1 つ
+                    WhenShown(Of frmReportEdit)(
+                        Sub(f)
+                            f.txtReportCode.Text = "R01"
+                            f.txtReportName.Text = "請求書"
+                            f.cboPrinter.SelectedItem = "PDF"
+                            f.cboPaperSize.Text = "A4"
+                            f.cboOrientation.SelectedValue = "1"
+                            f.numOffsetX.Value = 3
+                            WhenShown(Of frmDataFileViewer)(Sub(d) DoubleClickRow(d.DataGridView1, 0))
+                            f.cmdDataFile.PerformClick()
+                            WhenRowEdit(Sub(r)
+                                            r.cboItem.SelectedValue = "P01"
+                                            r.numX1.Value = 10.5D
+                                            r.numY1.Value = 20
+                                            r.ColorValue = "#FF0000"
+                                            r.uctStyle.FontStyle = 5
+                                        End Sub)
+                            f.cmdItemAdd.PerformClick()
+                            WhenRowEdit(Sub(r)
+                                            r.cboItem.SelectedValue = "P02"
+                                            r.txtValue.Text = "合計"
+                                        End Sub)
+                            f.cmdItemAdd.PerformClick()
+                            f.tabParts.SelectedTab = f.tabLine
+                            WhenRowEdit(Sub(r)
+                                            r.cboLineType.SelectedValue = "1"
+                                            r.numX2.Value = 100.5D
+                                            r.numSize.Value = 2
+                                        End Sub)
+                            f.cmdLineAdd.PerformClick()
+                            f.tabParts.SelectedTab = f.tabImage
+                            WhenRowEdit(Sub(r)
+                                            r.txtValue.Text = "logo.png"
+                                            r.numX2.Value = 50.5D
+                                            r.numY2.Value = 30
+                                        End Sub)
+                            f.cmdImageAdd.PerformClick()
+                            f.tabParts.SelectedTab = f.tabItem
+                            Dim objFormat As New DataGridViewCellFormattingEventArgs(f.grdItem.Columns("色").Index, 0, "", GetType(String), New DataGridViewCellStyle())
+                            Raise(f.grdItem, "CellFormatting", objFormat)
+                            objItemColor = objFormat.CellStyle.BackColor
+                            f.cmdSave.PerformClick()
+                        End Sub)
+                    v.cmdAdd.PerformClick()
+                    strReports = v.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) String.Format("{0}|{1}|{2}", r.Cells("コード").Value, r.Cells("向き").Value, r.Cells("データファイル").Value)).ToArray()
+                End Sub)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = objCulture
+        End Try
 
         Assert.Equal({"R01|横|/tmp/PrintManager/Data/d.csv"}, strReports)
         Assert.Equal({"TRIAL|TRIAL01|R01|請求書|PDF|A4|1|3|0|1||0|False"}, Values("SELECT * FROM report_table"))
         Assert.Equal({"P01||10.5|20|5|#FF0000", "P02|合計|0|0|0|#000000"}, Values("SELECT REPORT_ITEM_CD, FIXED_STRING, X_POS, Y_POS, FONT_STYLE, FONT_COLOR FROM report_item_table ORDER BY 1"))
-        Assert.Equal({"1|1|0|100|2|False"}, Values("SELECT REPORT_LINE_ID, LINE_TYPE, X1_POS, X2_POS, LINE_THICKNESS, INVALID_FLG FROM report_line_table"))
-        Assert.Equal({"1|logo.png|50|30"}, Values("SELECT REPORT_IMAGE_ID, FILE_NAME, X2_POS, Y2_POS FROM report_image_table"))
+        Assert.Equal({"1|1|0|100.5|2|False"}, Values("SELECT REPORT_LINE_ID, LINE_TYPE, X1_POS, X2_POS, LINE_THICKNESS, INVALID_FLG FROM report_line_table"))
+        Assert.Equal({"1|logo.png|50.5|30"}, Values("SELECT REPORT_IMAGE_ID, FILE_NAME, X2_POS, Y2_POS FROM report_image_table"))
         Assert.Equal(Color.FromArgb(255, 0, 0).ToArgb(), objItemColor.ToArgb())
         Dim objData As DataRow = New PrintExecute.clsReportTable().GetReportData().Rows.Cast(Of DataRow)().Single()
         Assert.Equal({"試用システム", "請求書", "横", "/tmp/PrintManager/Data/d.csv"}, {objData("SYSTEM_NAME"), objData("REPORT_NAME"), objData("ORIENTATION"), objData("DATA_FILE")})

@@ -158,13 +158,13 @@ Public Class clsDataFileTable
     '戻り値   :取得結果のレコードセット
     '編集日付 :2016/01/10
     '****************************************************************************
-    Friend Function GetRecord(Optional avKeys As KeysStructure = Nothing) As DataTable
+    Friend Function GetRecord(Optional avKeys As KeysStructure? = Nothing) As DataTable
         Dim strSQL As String = String.Empty
 
         'SQL文の作成
         strSQL &= String.Format(" SELECT * FROM {0} ", TABLE_NAME)
         If Not IsNothing(avKeys) Then
-            strSQL &= String.Format(" WHERE    DATA_FILE_ID = {0} ", avKeys.DATA_FILE_ID)
+            strSQL &= String.Format(" WHERE    DATA_FILE_ID = {0} ", avKeys.Value.DATA_FILE_ID)
         End If
         ' DATA_FILE_ID is the last tie-breaker, so rows with equal order number and name still
         ' come back in a fixed order.
@@ -515,18 +515,18 @@ Public Class clsMailMergeLayoutItemMaster
     '戻り値   :取得結果のレコードセット
     '編集日付 :2016/01/10
     '****************************************************************************
-    Friend Function GetRecord(Optional avKeys As KeysStructure = Nothing) As DataTable
+    Friend Function GetRecord(Optional avKeys As KeysStructure? = Nothing) As DataTable
         Dim strSQL As String = String.Empty
 
         'SQL文の作成
         strSQL &= String.Format(" SELECT * FROM {0} ", TABLE_NAME)
         If Not IsNothing(avKeys) Then
-            strSQL &= String.Format(" WHERE    SYSTEM_CD     = '{0}' ", Replace(avKeys.SYSTEM_CD, "'", "''"))
-            strSQL &= String.Format("  AND     SUB_SYSTEM_CD = '{0}' ", Replace(avKeys.SUB_SYSTEM_CD, "'", "''"))
-            strSQL &= String.Format("  AND     LAYOUT_CD     = '{0}' ", Replace(avKeys.LAYOUT_CD, "'", "''"))
+            strSQL &= String.Format(" WHERE    SYSTEM_CD     = '{0}' ", Replace(avKeys.Value.SYSTEM_CD, "'", "''"))
+            strSQL &= String.Format("  AND     SUB_SYSTEM_CD = '{0}' ", Replace(avKeys.Value.SUB_SYSTEM_CD, "'", "''"))
+            strSQL &= String.Format("  AND     LAYOUT_CD     = '{0}' ", Replace(avKeys.Value.LAYOUT_CD, "'", "''"))
             ' With an empty ITEM_CD, every item of the layout is returned.
-            If Not String.IsNullOrEmpty(avKeys.ITEM_CD) Then
-                strSQL &= String.Format("  AND     ITEM_CD      = '{0}' ", Replace(avKeys.ITEM_CD, "'", "''"))
+            If Not String.IsNullOrEmpty(avKeys.Value.ITEM_CD) Then
+                strSQL &= String.Format("  AND     ITEM_CD      = '{0}' ", Replace(avKeys.Value.ITEM_CD, "'", "''"))
             End If
         End If
         strSQL &= String.Format(" ORDER BY {0}, {1}, {2}, {3}, {4} ", "SYSTEM_CD", "SUB_SYSTEM_CD", "LAYOUT_CD", "ORDER_NUMBER", "ITEM_CD")

@@ -62,15 +62,15 @@ Public Class clsMailMergeLayoutMaster
 #End Region
 
 #Region "データ取得"
-    Friend Function GetRecord(Optional ByVal avKeys As KeysStructure = Nothing) As DataTable
+    Friend Function GetRecord(Optional ByVal avKeys As KeysStructure? = Nothing) As DataTable
         Dim strSql As String = String.Empty
         strSql += String.Format(" SELECT * FROM {0} ", TABLE_NAME)
 
         'パラメータより追記
         If Not IsNothing(avKeys) Then
-            strSql += String.Format(" WHERE    SYSTEM_CD     = '{0}' ", SqlEscape(avKeys.SYSTEM_CD))
-            strSql += String.Format("  AND     SUB_SYSTEM_CD = '{0}' ", SqlEscape(avKeys.SUB_SYSTEM_CD))
-            strSql += String.Format("  AND     LAYOUT_CD     = '{0}' ", SqlEscape(avKeys.LAYOUT_CD))
+            strSql += String.Format(" WHERE    SYSTEM_CD     = '{0}' ", SqlEscape(avKeys.Value.SYSTEM_CD))
+            strSql += String.Format("  AND     SUB_SYSTEM_CD = '{0}' ", SqlEscape(avKeys.Value.SUB_SYSTEM_CD))
+            strSql += String.Format("  AND     LAYOUT_CD     = '{0}' ", SqlEscape(avKeys.Value.LAYOUT_CD))
         End If
 
         strSql += String.Format(" ORDER BY {0}, {1}, {2} ", "SYSTEM_CD", "SUB_SYSTEM_CD", "LAYOUT_CD")

@@ -40,19 +40,19 @@ Public Class clsMailMergeReportTable
     ''' </summary>
     ''' <param name="avKeys">連番(Optional)</param>
     ''' <returns></returns>
-    Friend Function GetRecord(Optional ByVal avKeys As KeysStructure = Nothing) As DataTable
+    Friend Function GetRecord(Optional ByVal avKeys As KeysStructure? = Nothing) As DataTable
 
         Dim strSQL As String = String.Empty
 
         strSQL += String.Format(" SELECT * FROM {0} ", TABLE_NAME)
         If Not IsNothing(avKeys) Then
-            strSQL += String.Format(" WHERE    SYSTEM_CD     = '{0}' ", SqlText(avKeys.SYSTEM_CD))
-            strSQL += String.Format("  AND     SUB_SYSTEM_CD = '{0}' ", SqlText(avKeys.SUB_SYSTEM_CD))
-            strSQL += String.Format("  AND     REPORT_CD     = '{0}' ", SqlText(avKeys.REPORT_CD))
+            strSQL += String.Format(" WHERE    SYSTEM_CD     = '{0}' ", SqlText(avKeys.Value.SYSTEM_CD))
+            strSQL += String.Format("  AND     SUB_SYSTEM_CD = '{0}' ", SqlText(avKeys.Value.SUB_SYSTEM_CD))
+            strSQL += String.Format("  AND     REPORT_CD     = '{0}' ", SqlText(avKeys.Value.REPORT_CD))
         End If
         ' The column names come from NameOf, so renaming a structure field also renames the column
         ' in the SQL. NameOf(avKeys.SYSTEM_CD) yields SYSTEM_CD.
-        strSQL += String.Format(" ORDER BY {0}, {1}, {2} ", NameOf(avKeys.SYSTEM_CD), NameOf(avKeys.SUB_SYSTEM_CD), NameOf(ValuesStructure.LAYOUT_CD))
+        strSQL += String.Format(" ORDER BY {0}, {1}, {2} ", NameOf(avKeys.Value.SYSTEM_CD), NameOf(avKeys.Value.SUB_SYSTEM_CD), NameOf(ValuesStructure.LAYOUT_CD))
 
         Return objSQLite.GetDataTable(strSQL)
 
@@ -211,7 +211,7 @@ Public Class clsMailMergeReportTable
 
     ''' <summary>
     ''' This returns one row for each layout item that has an Excel cell position. Items match on
-    ''' the report's own system, subsystem and layout code. Cell positions match only on LAYOUT_CD
+    ''' the layout's system, subsystem and layout code. Cell positions match only on LAYOUT_CD
     ''' and ITEM_CD.
     ''' </summary>
     Public Function GetExcelReportData() As DataTable
@@ -232,8 +232,8 @@ Public Class clsMailMergeReportTable
         strSQL += "         ,L.CONFIG_VALUE || F.LAYOUT_FILENAME   LAYOUT_FILE "
         strSQL += String.Format(" FROM     {0} R ", TABLE_NAME)
         strSQL += "         INNER JOIN MAIL_MERGE_LAYOUT_ITEM_MASTER I "
-        strSQL += "          On I.SYSTEM_CD     = R.SYSTEM_CD "
-        strSQL += "         AND I.SUB_SYSTEM_CD = R.SUB_SYSTEM_CD "
+        strSQL += "          On I.SYSTEM_CD     = R.LAYOUT_SYSTEM_CD "
+        strSQL += "         AND I.SUB_SYSTEM_CD = R.LAYOUT_SUB_SYSTEM_CD "
         strSQL += "         AND I.LAYOUT_CD     = R.LAYOUT_CD "
         strSQL += "         INNER JOIN EXCEL_OUTPUT_LAYOUT_CELL_POS_MASTER C "
         strSQL += "          On C.LAYOUT_CD     = I.LAYOUT_CD "

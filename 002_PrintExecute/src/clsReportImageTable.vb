@@ -46,9 +46,9 @@ Public Class clsReportImageTable
                     If Not String.IsNullOrEmpty(avKeys.REPORT_CD) Then
                         vSQL &= String.Format("  AND     REPORT_CD      = '{0}' ", EscapeSql(avKeys.REPORT_CD))
 
-                        ' CStr of an Integer is never empty, so once REPORT_CD is set the image ID
-                        ' is always filtered on. A key after Init carries ID 0.
-                        If Not String.IsNullOrEmpty(CStr(avKeys.REPORT_IMAGE_ID)) Then
+                        ' Image IDs start at 1, so ID 0 (a key after Init) lists every image of the
+                        ' report.
+                        If avKeys.REPORT_IMAGE_ID <> 0 Then
                             vSQL &= String.Format("  AND     REPORT_IMAGE_ID = {0} ", avKeys.REPORT_IMAGE_ID)
                         End If
                     End If
@@ -57,7 +57,7 @@ Public Class clsReportImageTable
         End If
 
         vSQL &= String.Format(" ORDER BY {0}, {1}, {2}, {3} ",
-                              "SYSTEM_CD", "SUB_SYSTEM_CD", "REPORT_CD", "REPORT_LINE_ID")
+                              "SYSTEM_CD", "SUB_SYSTEM_CD", "REPORT_CD", "REPORT_IMAGE_ID")
 
         Return objSQLite.GetDataTable(vSQL)
     End Function
@@ -88,7 +88,7 @@ Public Class clsReportImageTable
         vSQL &= String.Format(" WHERE    SYSTEM_CD      = '{0}' ", EscapeSql(avKeys.SYSTEM_CD))
         vSQL &= String.Format("  AND     SUB_SYSTEM_CD  = '{0}' ", EscapeSql(avKeys.SUB_SYSTEM_CD))
         vSQL &= String.Format("  AND     REPORT_CD      = '{0}' ", EscapeSql(avKeys.REPORT_CD))
-        vSQL &= String.Format(" ORDER BY {0}, {1}, {2}, {3} ",
+        vSQL &= String.Format(" ORDER BY {0}, {1}, {2}, {3}, {4} ",
                                "SYSTEM_CD", "SUB_SYSTEM_CD", "REPORT_CD", "ORDER_NUMBER", "FILE_NAME")
 
         Return objSQLite.GetDataTable(vSQL)
@@ -177,10 +177,10 @@ Public Class clsReportImageTable
         ' A null string reaches String.Format as Nothing and is written as '', so text columns get
         ' an empty string and never NULL.
         vSQL &= String.Format(",'{0}'", EscapeSql(avValues.FILE_NAME))
-        vSQL &= String.Format(", {0} ", avValues.X1_POS)
-        vSQL &= String.Format(", {0} ", avValues.X2_POS)
-        vSQL &= String.Format(", {0} ", avValues.Y1_POS)
-        vSQL &= String.Format(", {0} ", avValues.Y2_POS)
+        vSQL &= String.Format(", {0} ", avValues.X1_POS.ToString(Globalization.CultureInfo.InvariantCulture))
+        vSQL &= String.Format(", {0} ", avValues.X2_POS.ToString(Globalization.CultureInfo.InvariantCulture))
+        vSQL &= String.Format(", {0} ", avValues.Y1_POS.ToString(Globalization.CultureInfo.InvariantCulture))
+        vSQL &= String.Format(", {0} ", avValues.Y2_POS.ToString(Globalization.CultureInfo.InvariantCulture))
         vSQL &= String.Format(",'{0}'", EscapeSql(avValues.REMARK))
         vSQL &= String.Format(",{0}", avValues.ORDER_NUMBER.ToString)
         vSQL &= String.Format(",'{0}'", EscapeSql(avValues.INVALID_FLG))
@@ -201,10 +201,10 @@ Public Class clsReportImageTable
 
         vSQL &= String.Format(" UPDATE {0}", TABLE_NAME)
         vSQL &= String.Format(" SET    FILE_NAME      = '{0}'", EscapeSql(avValues.FILE_NAME))
-        vSQL &= String.Format("       ,X1_POS           = {0}", avValues.X1_POS.ToString)
-        vSQL &= String.Format("       ,X2_POS           = {0}", avValues.X2_POS.ToString)
-        vSQL &= String.Format("       ,Y1_POS           = {0}", avValues.Y1_POS.ToString)
-        vSQL &= String.Format("       ,Y2_POS           = {0}", avValues.Y2_POS.ToString)
+        vSQL &= String.Format("       ,X1_POS           = {0}", avValues.X1_POS.ToString(Globalization.CultureInfo.InvariantCulture))
+        vSQL &= String.Format("       ,X2_POS           = {0}", avValues.X2_POS.ToString(Globalization.CultureInfo.InvariantCulture))
+        vSQL &= String.Format("       ,Y1_POS           = {0}", avValues.Y1_POS.ToString(Globalization.CultureInfo.InvariantCulture))
+        vSQL &= String.Format("       ,Y2_POS           = {0}", avValues.Y2_POS.ToString(Globalization.CultureInfo.InvariantCulture))
         vSQL &= String.Format("       ,REMARK           = '{0}'", EscapeSql(avValues.REMARK))
         vSQL &= String.Format("       ,ORDER_NUMBER     = {0}", avValues.ORDER_NUMBER.ToString)
         vSQL &= String.Format("       ,INVALID_FLG      = '{0}'", EscapeSql(avValues.INVALID_FLG))

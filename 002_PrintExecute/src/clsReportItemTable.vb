@@ -57,7 +57,7 @@ Public Class clsReportItemTable
             End If
         End If
 
-        vSQL &= String.Format(" ORDER BY {0}, {1}, {2}, {3}, {3} ",
+        vSQL &= String.Format(" ORDER BY {0}, {1}, {2}, {3}, {4} ",
                               "SYSTEM_CD", "SUB_SYSTEM_CD", "REPORT_CD", "ORDER_NUMBER", "REPORT_ITEM_CD")
 
         Return objSQLite.GetDataTable(vSQL)
@@ -197,8 +197,8 @@ Public Class clsReportItemTable
         vSQL &= String.Format(",'{0}'", EscapeSql(avKeys.REPORT_CD))
         vSQL &= String.Format(",'{0}'", EscapeSql(avKeys.REPORT_ITEM_CD))
         vSQL &= String.Format(",'{0}'", EscapeSql(avValues.FIXED_STRING))
-        vSQL &= String.Format(", {0} ", avValues.X_POS)
-        vSQL &= String.Format(", {0} ", avValues.Y_POS)
+        vSQL &= String.Format(", {0} ", avValues.X_POS.ToString(Globalization.CultureInfo.InvariantCulture))
+        vSQL &= String.Format(", {0} ", avValues.Y_POS.ToString(Globalization.CultureInfo.InvariantCulture))
         vSQL &= String.Format(",'{0}'", EscapeSql(avValues.FONT_NAME))
         vSQL &= String.Format(", {0} ", avValues.FONT_SIZE)
         vSQL &= String.Format(", {0} ", avValues.FONT_STYLE)
@@ -227,8 +227,8 @@ Public Class clsReportItemTable
         ' same value.
         vSQL &= String.Format(" SET    REPORT_ITEM_CD   = '{0}'", EscapeSql(avKeys.REPORT_ITEM_CD))
         vSQL &= String.Format("       ,FIXED_STRING     = '{0}'", EscapeSql(avValues.FIXED_STRING))
-        vSQL &= String.Format("       ,X_POS            = {0}", avValues.X_POS.ToString)
-        vSQL &= String.Format("       ,Y_POS            = {0}", avValues.Y_POS.ToString)
+        vSQL &= String.Format("       ,X_POS            = {0}", avValues.X_POS.ToString(Globalization.CultureInfo.InvariantCulture))
+        vSQL &= String.Format("       ,Y_POS            = {0}", avValues.Y_POS.ToString(Globalization.CultureInfo.InvariantCulture))
         vSQL &= String.Format("       ,FONT_NAME        = '{0}'", EscapeSql(avValues.FONT_NAME))
         vSQL &= String.Format("       ,FONT_SIZE        = {0}", avValues.FONT_SIZE.ToString)
         vSQL &= String.Format("       ,FONT_STYLE       = {0}", avValues.FONT_STYLE.ToString)

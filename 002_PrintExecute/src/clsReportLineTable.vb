@@ -86,7 +86,7 @@ Public Class clsReportLineTable
                 strSelect &= String.Format("  AND     SUB_SYSTEM_CD  = '{0}' ", SqlText(avKeys.SUB_SYSTEM_CD))
                 If (Not String.IsNullOrEmpty(avKeys.REPORT_CD)) Then
                     strSelect &= String.Format("  AND     REPORT_CD      = '{0}' ", SqlText(avKeys.REPORT_CD))
-                    If (Not String.IsNullOrEmpty(CStr(avKeys.REPORT_LINE_ID))) Then
+                    If (avKeys.REPORT_LINE_ID <> 0) Then
                         strSelect &= String.Format("  AND     REPORT_LINE_ID = {0} ", avKeys.REPORT_LINE_ID)
                     End If
                 End If
@@ -195,10 +195,10 @@ Public Class clsReportLineTable
                                    clsReportLineTable.TABLE_NAME, SqlText(avKeys.SYSTEM_CD), SqlText(avKeys.SUB_SYSTEM_CD), SqlText(avKeys.REPORT_CD))
         strInsert &= String.Format(",'{0}'", SqlText(avValues.LINE_TYPE)) ' TEXT
         strInsert &= String.Format(",'{0}'", SqlText(avValues.FILL)) ' TEXT
-        strInsert &= String.Format(", {0} ", avValues.X1_POS.ToString) ' FLOAT
-        strInsert &= String.Format(", {0} ", avValues.X2_POS.ToString) ' FLOAT
-        strInsert &= String.Format(", {0} ", avValues.Y1_POS.ToString) ' FLOAT
-        strInsert &= String.Format(", {0} ", avValues.Y2_POS.ToString) ' FLOAT
+        strInsert &= String.Format(", {0} ", avValues.X1_POS.ToString(Globalization.CultureInfo.InvariantCulture)) ' FLOAT
+        strInsert &= String.Format(", {0} ", avValues.X2_POS.ToString(Globalization.CultureInfo.InvariantCulture)) ' FLOAT
+        strInsert &= String.Format(", {0} ", avValues.Y1_POS.ToString(Globalization.CultureInfo.InvariantCulture)) ' FLOAT
+        strInsert &= String.Format(", {0} ", avValues.Y2_POS.ToString(Globalization.CultureInfo.InvariantCulture)) ' FLOAT
         strInsert &= String.Format(",'{0}'", SqlText(avValues.LINE_COLOR)) ' TEXT
         strInsert &= String.Format(", {0} ", avValues.LINE_THICKNESS.ToString) ' INTEGER
         strInsert &= String.Format(",'{0}'", SqlText(avValues.REMARK)) ' TEXT
@@ -217,10 +217,10 @@ Public Class clsReportLineTable
         ' Only value columns are set. Key columns cannot be changed through this method.
         strUpdate &= String.Format(" SET    LINE_TYPE      = '{0}'", SqlText(avValues.LINE_TYPE)) ' TEXT
         strUpdate &= String.Format("       ,FILL             = '{0}'", SqlText(avValues.FILL.ToString)) ' TEXT
-        strUpdate &= String.Format("       ,X1_POS           = {0}", avValues.X1_POS.ToString) ' FLOAT
-        strUpdate &= String.Format("       ,X2_POS           = {0}", avValues.X2_POS.ToString) ' FLOAT
-        strUpdate &= String.Format("       ,Y1_POS           = {0}", avValues.Y1_POS.ToString) ' FLOAT
-        strUpdate &= String.Format("       ,Y2_POS           = {0}", avValues.Y2_POS.ToString) ' FLOAT
+        strUpdate &= String.Format("       ,X1_POS           = {0}", avValues.X1_POS.ToString(Globalization.CultureInfo.InvariantCulture)) ' FLOAT
+        strUpdate &= String.Format("       ,X2_POS           = {0}", avValues.X2_POS.ToString(Globalization.CultureInfo.InvariantCulture)) ' FLOAT
+        strUpdate &= String.Format("       ,Y1_POS           = {0}", avValues.Y1_POS.ToString(Globalization.CultureInfo.InvariantCulture)) ' FLOAT
+        strUpdate &= String.Format("       ,Y2_POS           = {0}", avValues.Y2_POS.ToString(Globalization.CultureInfo.InvariantCulture)) ' FLOAT
         strUpdate &= String.Format("       ,LINE_COLOR       = '{0}'", SqlText(avValues.LINE_COLOR)) ' TEXT
         strUpdate &= String.Format("       ,LINE_THICKNESS   = {0}", avValues.LINE_THICKNESS.ToString) ' INTEGER
         strUpdate &= String.Format("       ,REMARK           = '{0}'", SqlText(avValues.REMARK)) ' TEXT

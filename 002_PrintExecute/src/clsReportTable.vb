@@ -26,16 +26,16 @@ Public Class clsReportTable
     Friend Function IsExist(ByVal avKeys As KeysStructure) As Boolean
         Return GetRecord(avKeys).Rows.Count > 0
     End Function
-    Friend Function GetRecord(Optional ByVal avKeys As KeysStructure = Nothing) As DataTable
+    Friend Function GetRecord(Optional ByVal avKeys As KeysStructure? = Nothing) As DataTable
         Dim sSQL As String = String.Empty
 
         ' The ORDER BY is appended after the optional WHERE, so it applies whether or not keys are
         ' given.
         sSQL &= String.Format(" SELECT * FROM {0} ", TABLE_NAME)
         If IsNothing(avKeys) = False Then
-            sSQL &= String.Format(" WHERE    SYSTEM_CD     = '{0}' ", EscapeSql(avKeys.SYSTEM_CD))
-            sSQL &= String.Format("  AND     SUB_SYSTEM_CD = '{0}' ", EscapeSql(avKeys.SUB_SYSTEM_CD))
-            sSQL &= String.Format("  AND     REPORT_CD     = '{0}' ", EscapeSql(avKeys.REPORT_CD))
+            sSQL &= String.Format(" WHERE    SYSTEM_CD     = '{0}' ", EscapeSql(avKeys.Value.SYSTEM_CD))
+            sSQL &= String.Format("  AND     SUB_SYSTEM_CD = '{0}' ", EscapeSql(avKeys.Value.SUB_SYSTEM_CD))
+            sSQL &= String.Format("  AND     REPORT_CD     = '{0}' ", EscapeSql(avKeys.Value.REPORT_CD))
         End If
         sSQL &= String.Format(" ORDER BY {0}, {1}, {2} ", "SYSTEM_CD", "SUB_SYSTEM_CD", "REPORT_CD")
 

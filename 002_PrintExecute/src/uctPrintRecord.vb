@@ -140,6 +140,7 @@ Public Class uctPrintRecord
                     .Folders = Folders
                 }
                 frm.ShowDialog()
+                frm.Dispose()
             End If
 
         Catch ex As Exception
