@@ -57,6 +57,7 @@ Public Class MasterTests
     <Fact>
     Public Sub UsersAreMaintainedAndCanLogIn()
         Dim strUsers As String() = Nothing
+        Dim strCaptions As String = Nothing
 
         InViewer(New frmUserViewer,
             Sub(v)
@@ -66,7 +67,7 @@ Public Class MasterTests
                             End Sub)
                 v.cmdAdd.PerformClick()
                 WhenRowEdit(Sub(f)
-                                Fill(f, "USER02", "鈴木")
+                                Fill(f, "USER02", "鈴木", True)
                                 f.chkAdmin.Checked = True
                             End Sub)
                 v.cmdAdd.PerformClick()
@@ -74,11 +75,17 @@ Public Class MasterTests
                 AnswerMessage()
                 v.cmdAdd.PerformClick()
                 EditRow(v.DataGridView1, 1, Sub(f) f.txtValue.Text = "pass2")
+                EditRow(v.DataGridView1, 2, Sub(f)
+                                                f.chkAdmin.PerformLayout()
+                                                f.chkInvalid.PerformLayout()
+                                                strCaptions = f.chkAdmin.Text & "|" & f.chkInvalid.Text
+                                            End Sub)
                 DeleteRow(v.DataGridView1, 2, v.cmdDelete)
                 strUsers = GridRows(v.DataGridView1, "ユーザID", "ユーザ名", "権限")
             End Sub)
 
         Assert.Equal({"ADMIN|管理者|管理者", "USER01|山田|一般"}, strUsers)
+        Assert.Equal("管理者|無効", strCaptions)
         Assert.Equal("このコードは既に登録されています。", Messages(0))
 
         Dim objLogin As New frmLogin

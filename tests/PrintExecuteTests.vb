@@ -41,12 +41,7 @@ Public Class PrintExecuteTests
 
     <Fact>
     Public Sub ClickOnAPrintedRowOpensTheChosenFolder()
-        Dim strLog As String = Path.Combine(Path.GetTempPath(), "xdg-open-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(strLog)
-        File.WriteAllText(Path.Combine(strLog, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> """ & strLog & "/opened""" & vbLf)
-        Process.Start("chmod", "+x " & strLog & "/xdg-open").WaitForExit()
-        Dim strPath As String = Environment.GetEnvironmentVariable("PATH")
-        Environment.SetEnvironmentVariable("PATH", strLog & ":" & strPath)
+        Dim strOpened As String = RecordCalls("xdg-open")
         AddReports()
         Dim objRecord As New uctPrintRecord("試用システム.試用サブシステム①.レポート名０１") With {.DataFileID = "1"}
         Dim strCaptions As String() = Nothing
@@ -64,17 +59,13 @@ Public Class PrintExecuteTests
                 f.lstFolder.SelectedIndex = 2
                 f.cmdOpen.PerformClick()
             End Sub)
-        Try
-            Raise(objRecord.lblStatus, "Click")
-            PumpUntil(Function() File.Exists(strLog & "/opened"))
-        Finally
-            Environment.SetEnvironmentVariable("PATH", strPath)
-        End Try
+        Raise(objRecord.lblStatus, "Click")
+        PumpUntil(Function() File.Exists(strOpened))
 
         Assert.Equal("試用システム.試用サブシステム①.レポート名０１", strTitle)
         Assert.Equal({"データ(/tmp/PrintManager/Data/)", "監視(/tmp/PrintManager/Monitor/)", "バックアップ(/tmp/PrintManager/Backup/)",
                       "エラー(/tmp/PrintManager/Error/)", "ログ(/tmp/PrintManager/Log/)"}, strCaptions)
-        Assert.Equal("/tmp/PrintManager/Backup/", File.ReadAllText(strLog & "/opened").Trim())
+        Assert.Equal("/tmp/PrintManager/Backup/", File.ReadAllText(strOpened).Trim())
     End Sub
 
     ''' <summary>状態欄をクリックして開いたフォルダ選択の一覧を返す。</summary>

@@ -242,6 +242,15 @@ Public Class PrintManagerTests
     End Sub
 
     <Fact>
+    Public Sub FileNameTemplateTakesTheAddressAndLeavesAnUnclosedBrace()
+        PrintExecute.BasCommon.objSQLite.PC_NAME = Dns.GetHostName()
+        Dim objConvert As Task(Of String) = Task.Run(Function() BasFunction.ConvertFileName("[IP_ADDRESS]_{yyyy}_{MM"))
+
+        Assert.True(objConvert.Wait(5000))
+        Assert.Matches("^\d+\.\d+\.\d+\.\d+_" & Today.Year & "_\{MM$", objConvert.Result)
+    End Sub
+
+    <Fact>
     Public Sub SetFontNameKeepsEachInstalledFontOnce()
         Dim objConfig As New clsConfigMaster
         objConfig.SetFontName()

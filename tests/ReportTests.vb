@@ -1,3 +1,4 @@
+Imports System.IO
 Imports PrintManager
 
 ''' <summary>印字項目マスタと帳票レイアウトデータ（帳票と、その項目・線・画像）</summary>
@@ -138,6 +139,27 @@ Public Class ReportTests
             End Sub)
 
         Assert.Empty(Values("SELECT REPORT_CD FROM report_table UNION ALL SELECT REPORT_CD FROM report_item_table UNION ALL SELECT REPORT_CD FROM report_image_table"))
+    End Sub
+
+    <Fact>
+    Public Sub ReportDialogFillsItsListsWithoutChangingTheDefaultPrinter()
+        Dim strCalled As String = RecordCalls("lpoptions")
+        Dim strOrientation As String = Nothing
+
+        WhenShown(Of frmReportEdit)(
+            Sub(f)
+                f.cboOrientation.DefaultValue("ORIENTATION") = "1"
+                strOrientation = f.cboOrientation.Text & "|" & f.cboOrientation.IsEdit
+                f.Close()
+            End Sub)
+        Using objEdit As New frmReportEdit("TRIAL", "TRIAL01", "")
+            objEdit.ShowDialog()
+            objEdit.cboPrinter.SetPrinterName()
+            Assert.Equal("PDF", objEdit.cboPrinter.Text)
+        End Using
+
+        Assert.False(File.Exists(strCalled))
+        Assert.Equal("横|False", strOrientation)
     End Sub
 
     <Fact>

@@ -13,6 +13,8 @@ Friend Module TestSupport
 
     Private ReadOnly Timers As New List(Of Timer)
 
+    Private ReadOnly OriginalPath As String = Environment.GetEnvironmentVariable("PATH")
+
     ''' <summary>型 T の画面が表示されたら、一度だけ avAction を実行する。</summary>
     Friend Sub WhenShown(Of T As Form)(ByVal avAction As Action(Of T), Optional ByVal avMatch As Func(Of T, Boolean) = Nothing)
         Dim objTimer As New Timer With {.Interval = 50}
@@ -44,7 +46,18 @@ Friend Module TestSupport
             objForm.Dispose()
         Next
         Messages.Clear()
+        Environment.SetEnvironmentVariable("PATH", OriginalPath)
     End Sub
+
+    ''' <summary>PATH の先頭に、引数を記録するだけの avCommand を置き、記録するファイルを返す（PATH は ResetScreens で戻る）。</summary>
+    Friend Function RecordCalls(ByVal avCommand As String) As String
+        Dim strDir As String = Path.Combine(Path.GetTempPath(), avCommand & "-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(strDir)
+        File.WriteAllText(Path.Combine(strDir, avCommand), "#!/bin/sh" & vbLf & "echo ""$@"" >> """ & strDir & "/called""" & vbLf)
+        Process.Start("chmod", "+x " & strDir & "/" & avCommand).WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", strDir & ":" & OriginalPath)
+        Return strDir & "/called"
+    End Function
 
     ''' <summary>次のメッセージボックスの文言を Messages に残し、avResult で閉じる。</summary>
     Friend Sub AnswerMessage(Optional ByVal avResult As DialogResult = DialogResult.OK)

@@ -150,14 +150,14 @@ Friend Module BasFunction
         strFileNameValue = strFileNameValue.Replace("[USER_NAME]", strUserName)
         strFileNameValue = strFileNameValue.Replace("[DOMAIN]", objGlobalProperties.DomainName)
         strFileNameValue = strFileNameValue.Replace("[PC_NAME]", objSQLite.PC_NAME)
-        strFileNameValue = strFileNameValue.Replace("[IP_ADDRESS]", System.Net.Dns.GetHostAddresses(objSQLite.PC_NAME)(3).ToString)
+        strFileNameValue = strFileNameValue.Replace("[IP_ADDRESS]", System.Net.Dns.GetHostAddresses(objSQLite.PC_NAME).FirstOrDefault(Function(objAddress) objAddress.AddressFamily = Net.Sockets.AddressFamily.InterNetwork)?.ToString)
         strFileNameValue = strFileNameValue.Replace("[PG_ID]", objSQLite.PG_ID)
 
         strDateTimeValue = GetDateTimeString(strFileNameValue)
 
         ' Each pass formats the first {...} group with the current time and replaces every copy of
-        ' it, so "{HHmm}" at 9:30 becomes "0930". An empty "{}", or a "}" before the first "{",
-        ' ends the loop and leaves any later groups untouched.
+        ' it, so "{HHmm}" at 9:30 becomes "0930". An empty "{}", a "}" before the first "{", or a
+        ' "{" with no "}" after it ends the loop and leaves any later groups untouched.
         Do Until String.IsNullOrEmpty(strDateTimeValue)
 
             ' Now is read on every pass, so separate groups may straddle a clock tick.
@@ -171,8 +171,8 @@ Friend Module BasFunction
     End Function
 
     ''' <summary>
-    ''' Returns the text between the first "{" and the next "}", or an empty string when there is
-    ''' none.
+    ''' Returns the text between the first "}" and the "{" nearest before it, or an empty string
+    ''' when there is none or the last "{" is not closed.
     ''' </summary>
     Private Function GetDateTimeString(ByVal avValue As String) As String
         Dim strResult As String = String.Empty
@@ -185,6 +185,7 @@ Friend Module BasFunction
                 strByte = avValue.Substring(intCount, 1)
                 If strByte = "{" Then
                     bolStart = True
+                    strResult = String.Empty
                 ElseIf strByte = "}" Then
                     bolStart = False
                     Exit For
@@ -193,6 +194,7 @@ Friend Module BasFunction
                 End If
             Next
         End With
+        If bolStart = True Then strResult = String.Empty
 
         Return strResult
 

@@ -14,8 +14,8 @@ Public Class cctCheckAdminFlg
     ''' <remarks></remarks>
     Private Sub cctCheckInvalidFlg_Layout(ByVal sender As Object, ByVal e As LayoutEventArgs) Handles Me.Layout
         ' CheckedChanged fires only on a change, so a box that starts unchecked gets its caption
-        ' here.
-        Me.Text = "一般"
+        ' here, and a checked box keeps its own.
+        Me.Text = If(Me.Checked, "管理者", "一般")
     End Sub
 
     ''' <summary>Checkedイベント</summary>

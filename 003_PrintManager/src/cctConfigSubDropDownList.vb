@@ -43,7 +43,7 @@ Public Class cctConfigSubDropDownList
     ''' <remarks>スペースは""に変換して判断。</remarks>
     Friend ReadOnly Property IsEdit As Boolean
         Get
-            If Me.Text = _DefaultValue Then
+            If CStr(Me.SelectedValue) = _DefaultValue Then
                 Return False
             Else
                 Return True
@@ -63,7 +63,7 @@ Public Class cctConfigSubDropDownList
 
             ' Doubling single quotes escapes them for the DataTable.Select filter. objDataValue is
             ' Nothing until SetValue runs.
-            objRows = objDataValue.Select(String.Format("CONFIG_VALUE='{0}'", _DefaultValue.Replace("'", "''")))
+            objRows = objDataValue.Select(String.Format("CONFIG_SUBKEY='{0}'", _DefaultValue.Replace("'", "''")))
             If objRows.Length > 0 Then
                 ' No matching row gives an empty string.
                 sReturnValue = objRows(0)("CONFIG_VALUE").ToString

@@ -24,10 +24,13 @@ Public Class cctPrinterDropDownList
     End Property
 
     Friend Sub SetPrinterName()
+        IsLocke = True
+        Me.DataSource = Nothing
         Items.Clear()
 
         Me.DataSource = objPrinter.GetPrinterList(_DefaultPrinter)
         Me.Text = _DefaultPrinter
+        IsLocke = False
     End Sub
 
     Friend Sub SetDefaultPrinter(avDefaultPrinter As String)

@@ -158,6 +158,7 @@ Public Class cctTextBox
                     g.DrawRectangle(p, r.X, r.Y, r.Width - 1, r.Height - 1)
                 Finally
                     p.Dispose()
+                    g.Dispose()
                 End Try
             End If
         End If
@@ -179,6 +180,7 @@ Public Class cctTextBox
             End If
         Finally
             f.Dispose()
+            g.Dispose()
         End Try
     End Sub
 

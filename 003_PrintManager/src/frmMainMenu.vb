@@ -118,9 +118,9 @@ Public Class frmMainMenu
         If Not String.IsNullOrEmpty(strMsg) Then
             MessageBox.Show(strMsg, Me.Text, MessageBoxButtons.OK, objIcon)
             If objIcon = MessageBoxIcon.Error Then
-                ' Close does not leave this handler. The status Select below still runs, so a
-                ' REGIST status still gets the login dialog.
+                ' Close does not leave this handler, so it is left here before the login dialog.
                 Me.Close()
+                Exit Sub
             End If
         End If
 
@@ -217,9 +217,9 @@ Public Class frmMainMenu
     'データファイル定義Viewerボタン押下イベント
     '#######################################################
     Private Sub cmdDataFileViewer_Click(sender As Object, e As EventArgs) Handles cmdDataFileViewer.Click
-        Dim objForm As New frmDataFileViewer(frmDataFileViewer.WakeStatus.EDIT)
-
-        objForm.ShowDialog()
+        Using objForm As New frmDataFileViewer(frmDataFileViewer.WakeStatus.EDIT)
+            objForm.ShowDialog()
+        End Using
     End Sub
 #End Region
 
