@@ -68,7 +68,7 @@ Public Class clsMailMergeReportTable
 
         Dim strSQL As String = String.Empty
 
-        strSQL += String.Empty & " SELECT   R.REPORT_CD         コード "
+        strSQL += " SELECT   R.REPORT_CD         コード "
         strSQL += "         ,R.REPORT_NAME       レポート名称 "
         strSQL += "         ,O.CONFIG_VALUE || R.REPORT_FILE_NAME  出力ファイル "
         strSQL += "         ,L.CONFIG_VALUE || F.LAYOUT_FILENAME   レイアウトファイル "

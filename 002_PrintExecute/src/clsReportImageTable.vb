@@ -105,8 +105,6 @@ Public Class clsReportImageTable
         ' display name and once with an _ORG suffix, and both hold the stored value at load time.
         Dim vSQL As String = String.Empty
 
-        vSQL &= String.Empty
-
         vSQL &= " SELECT   I.REPORT_IMAGE_ID"
 
         vSQL &= "         ,I.FILE_NAME ファイル名 "

@@ -73,8 +73,6 @@ Public Class clsReportItemTable
     Friend Function GetViewerSql(ByVal avKeys As clsReportItemTable.KeysStructure) As String
         Dim vSQL As String = String.Empty
 
-        vSQL &= String.Empty
-
         ' The item name comes from PRINT_ITEM_MASTER through an INNER JOIN, so an item whose
         ' REPORT_ITEM_CD has no master row does not appear in the result at all.
         vSQL &= " SELECT   P.PRINT_ITEM_NAME 帳票項目名称 "

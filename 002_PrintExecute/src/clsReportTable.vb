@@ -48,7 +48,7 @@ Public Class clsReportTable
     Friend Function GetViewerSql(ByVal avKeys As KeysStructure) As String
         Dim sSQL As String = String.Empty
 
-        sSQL &= String.Empty & " SELECT   R.REPORT_CD       コード "
+        sSQL &= " SELECT   R.REPORT_CD       コード "
         sSQL &= "         ,R.REPORT_NAME     帳票名称 "
         sSQL &= "         ,R.PRINTER_NAME    プリンタ "
         sSQL &= "         ,R.PAPER_SIZE      用紙サイズ "
