@@ -339,13 +339,13 @@ Friend Module BasFunction
         Dim bolResult As Boolean = False
         ' GetTypeFromProgID returns Nothing for an unregistered ProgID. Where ProgIDs cannot be
         ' resolved at all (Mono throws NotImplementedException), the application counts as not installed.
-        Dim objColor As System.Type = Nothing
+        Dim objType As System.Type = Nothing
         Try
-            objColor = Type.GetTypeFromProgID(avApplicationName)
+            objType = Type.GetTypeFromProgID(avApplicationName)
         Catch ex As NotImplementedException
         End Try
 
-        If Not (objColor Is Nothing) Then
+        If Not (objType Is Nothing) Then
 
             bolResult = True
 

@@ -12,7 +12,7 @@ Public Class cctCheckAdminFlg
 
     ''' <summary>画面描画イベント</summary>
     ''' <remarks></remarks>
-    Private Sub cctCheckInvalidFlg_Layout(ByVal sender As Object, ByVal e As LayoutEventArgs) Handles Me.Layout
+    Private Sub cctCheckAdminFlg_Layout(ByVal sender As Object, ByVal e As LayoutEventArgs) Handles Me.Layout
         ' CheckedChanged fires only on a change, so a box that starts unchecked gets its caption
         ' here, and a checked box keeps its own.
         Me.Text = If(Me.Checked, "管理者", "一般")

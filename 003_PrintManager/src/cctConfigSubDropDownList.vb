@@ -82,9 +82,9 @@ Public Class cctConfigSubDropDownList
     ''' <param name="avBlank">ブランク有無</param>
     ''' <remarks></remarks>
     Friend Sub SetValue(avCONFIG_KEY As String, Optional avBlank As Boolean = False)
-        Dim clsM0740 As New clsConfigMaster
+        Dim objConfigMaster As New clsConfigMaster
         ' The table is kept for the default lookups. Codes are not shown next to the names.
-        objDataValue = clsM0740.GetComboList(avCONFIG_KEY)
+        objDataValue = objConfigMaster.GetComboList(avCONFIG_KEY)
         MyBase.SetDataTable(objDataValue, avBlank)
     End Sub
 End Class

@@ -2,7 +2,7 @@ Imports System.Drawing.Printing
 Imports System.Management
 Public Class cctPrinterDropDownList
     Inherits cctComboBox
-    Dim IsLocke As Boolean = False
+    Dim IsLocked As Boolean = False
     Dim objPrinter As clsPrinter = New clsPrinter
 
     Public Sub New()
@@ -17,34 +17,34 @@ Public Class cctPrinterDropDownList
         End Get
         Set(ByVal Value As String)
             _DefaultPrinter = Value
-            IsLocke = True
+            IsLocked = True
             SetDefaultPrinter(Value)
-            IsLocke = False
+            IsLocked = False
         End Set
     End Property
 
     Friend Sub SetPrinterName()
-        IsLocke = True
+        IsLocked = True
         Me.DataSource = Nothing
         Items.Clear()
 
         Me.DataSource = objPrinter.GetPrinterList(_DefaultPrinter)
         Me.Text = _DefaultPrinter
-        IsLocke = False
+        IsLocked = False
     End Sub
 
     Friend Sub SetDefaultPrinter(avDefaultPrinter As String)
         objPrinter.SetDefaultPrinter(avDefaultPrinter)
-        IsLocke = True
+        IsLocked = True
         Me.Text = avDefaultPrinter
-        IsLocke = False
+        IsLocked = False
 
     End Sub
 
     Private Sub Me_SelectedIndexChanged(sender As Object, e As EventArgs) Handles Me.SelectedIndexChanged
         ' Setting Text in code raises this event; the flag stops that from setting the default
         ' printer again.
-        If IsLocke Then Exit Sub
+        If IsLocked Then Exit Sub
         ' Skip when no item is selected.
         If Me.SelectedIndex = -1 Then Exit Sub
         Me.SetDefaultPrinter(Me.Text)

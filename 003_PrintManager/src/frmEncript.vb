@@ -24,7 +24,7 @@ Public Class frmEncript
         Me.Close()
     End Sub
 
-    Private Sub frmPasswordEncript_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmEncript_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
     End Sub
 End Class
