@@ -185,11 +185,11 @@ Public Class cctTextBox
     End Sub
 
     ''' <summary>
-    ''' ImeMode 0 is NoControl. Any other mode forces a single-line border, so the IME colour border
+    ''' Any ImeMode other than NoControl forces a single-line border, so the IME colour border
     ''' has something to draw on.
     ''' </summary>
     Private Sub cctTextBox_Layout(sender As Object, e As LayoutEventArgs) Handles Me.Layout
-        If Me.ImeMode <> 0 Then
+        If Me.ImeMode <> ImeMode.NoControl Then
             Me.BorderStyle = BorderStyle.FixedSingle
         End If
     End Sub

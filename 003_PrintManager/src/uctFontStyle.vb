@@ -70,33 +70,33 @@ Public Class uctFontStyle
 
         lFontStyle = avFontStyle
         ' --- 最初に取消し線の設定値を求める
-        If 8 <= lFontStyle Then
+        If Drawing.FontStyle.Strikeout <= lFontStyle Then
             chkSTRIKEOUT.Checked = True
-            lFontStyle = lFontStyle - 8
+            lFontStyle = lFontStyle - Drawing.FontStyle.Strikeout
         Else
             chkSTRIKEOUT.Checked = False
         End If
 
         ' --- 2番目に下線の設定値を求める
-        If 4 <= lFontStyle Then
+        If Drawing.FontStyle.Underline <= lFontStyle Then
             chkUNDERLINE.Checked = True
-            lFontStyle = lFontStyle - 4
+            lFontStyle = lFontStyle - Drawing.FontStyle.Underline
         Else
             chkUNDERLINE.Checked = False
         End If
 
         ' --- 3番目に斜体の設定値を求める
-        If 2 <= lFontStyle Then
+        If Drawing.FontStyle.Italic <= lFontStyle Then
             chkITALIC.Checked = True
-            lFontStyle = lFontStyle - 2
+            lFontStyle = lFontStyle - Drawing.FontStyle.Italic
         Else
             chkITALIC.Checked = False
         End If
 
         ' --- 4番目に太字の設定値を求める
-        If 1 <= lFontStyle Then
+        If Drawing.FontStyle.Bold <= lFontStyle Then
             chkBOLD.Checked = True
-            lFontStyle = lFontStyle - 1
+            lFontStyle = lFontStyle - Drawing.FontStyle.Bold
         Else
             chkBOLD.Checked = False
         End If
