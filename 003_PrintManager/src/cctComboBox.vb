@@ -56,7 +56,6 @@ Public Class cctComboBox
         Dim objTable As DataTable = Nothing
         Dim objRow As DataRow = Nothing
 
-        Dim i As Integer = 0
         Dim j As Integer = 0
 
         Try

@@ -87,7 +87,7 @@ Public Class frmReportEdit
     End Sub
 
     Private Sub cmdDelete_Click(sender As Object, e As EventArgs) Handles cmdItemDelete.Click, cmdLineDelete.Click, cmdImageDelete.Click
-        Dim objRow As DataRow = SelectedDataRow(CType(CType(sender, Control).Parent.Controls.OfType(Of DataGridView)().First(), DataGridView))
+        Dim objRow As DataRow = SelectedDataRow(CType(sender, Control).Parent.Controls.OfType(Of DataGridView)().First())
         If objRow IsNot Nothing Then objRow.Delete()
     End Sub
 

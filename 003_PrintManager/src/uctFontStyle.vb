@@ -1,6 +1,5 @@
 Public Class uctFontStyle
     Private objFontStyle As Drawing.FontStyle = Drawing.FontStyle.Regular
-    Private _FontStyle As Integer = 0
 
     ''' <summary>
     ''' Reads the boxes each time, so the value matches what is shown.
@@ -19,7 +18,6 @@ Public Class uctFontStyle
     ''' this side effect before building the sample font.
     ''' </summary>
     Private Function GetFontStyle() As Integer
-        Dim wFontStyle As Integer = 0
         objFontStyle = Drawing.FontStyle.Regular
 
         If chkBOLD.Checked Then
