@@ -5,7 +5,7 @@ Imports System.Text
 Public Class frmReceiveErrorMessage
   Dim udpClientR As UdpClient = Nothing
 
-  Private Sub Form1_Load(sender As Object, e As EventArgs) Handles Me.Load
+  Private Sub frmReceiveErrorMessage_Load(sender As Object, e As EventArgs) Handles Me.Load
     Dim port_num As Integer = 2001
     Dim msg As String = String.Empty
 
@@ -88,7 +88,7 @@ Public Class frmReceiveErrorMessage
     RichTextBox1.Text = str & ControlChars.NewLine & RichTextBox1.Text
   End Sub
 
-  Private Sub Form1_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+  Private Sub frmReceiveErrorMessage_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
     'Closeする
     If udpClientR IsNot Nothing Then
       ' Closing the client ends the pending receive, which then reaches the
@@ -128,7 +128,7 @@ Public Class frmReceiveErrorMessage
 
     MessageBox.Show(msg, Me.Text, MessageBoxButtons.OK, icon)
     ' The new port only takes effect on the next start because the socket is bound only in
-    ' Form1_Load.
+    ' frmReceiveErrorMessage_Load.
     Me.Close()
 
   End Sub
