@@ -57,6 +57,8 @@ Public Class MailMergeTests
                         f.cmdSave.PerformClick()
                     End Sub)
                 DoubleClickRow(v.DataGridView1, 0)
+                ' 無効区分が設定に無い項目も、レイアウトとともに消える
+                Execute("INSERT INTO mail_merge_layout_item_master VALUES ('TRIAL','TRIAL01','L02','I09','旧','',0,'')")
                 DeleteRow(v.DataGridView1, 1, v.cmdDelete)
                 strLayouts = v.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) String.Format("{0}|{1}", r.Cells("コード").Value, r.Cells("レイアウトファイル名").Value)).ToArray()
             End Sub)

@@ -49,7 +49,7 @@ Public Class frmMailMergeLayoutViewer
 
         If DataGridView1.CurrentRow Is Nothing OrElse Not ConfirmDelete() Then Exit Sub
 
-        For Each objRow As DataRow In objSQLite.GetDataTable(objLayoutItem.GetViewerSql(objItemKeys)).Rows
+        For Each objRow As DataRow In objLayoutItem.GetRecord(objItemKeys).Rows
             objItemKeys.ITEM_CD = objRow("ITEM_CD").ToString()
             objLayoutItem.DelRecord(objItemKeys)
         Next
